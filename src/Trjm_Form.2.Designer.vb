@@ -1,0 +1,49 @@
+Partial Class Trjm_Form
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents Eng_Seg As System.Windows.Forms.TextBox
+    Friend WithEvents Arb_Seg As System.Windows.Forms.TextBox
+    Friend WithEvents First_Seg As System.Windows.Forms.Button
+    Friend WithEvents Last_Seg As System.Windows.Forms.Button
+    Friend WithEvents Previos_Seg As System.Windows.Forms.Button
+    Friend WithEvents Next_Seg As System.Windows.Forms.Button
+    Friend WithEvents MenuStrip1 As System.Windows.Forms.MenuStrip
+    Friend WithEvents FileToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CloseSourceTMToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ExitToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents OpenDialog As System.Windows.Forms.OpenFileDialog
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents Right_Seg_Box_Label As System.Windows.Forms.Label
+    Friend WithEvents Left_Seg_Box_Label As System.Windows.Forms.Label
+    Friend WithEvents Chng_Dir_Btn As System.Windows.Forms.Button
+    Friend WithEvents Search_Btn As System.Windows.Forms.Button
+    Friend WithEvents OpenToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Search_Text_Box As System.Windows.Forms.TextBox
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents ToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Seg_Number As System.Windows.Forms.Label
+    Friend WithEvents Last_Seg_Number As System.Windows.Forms.Label
+    Friend WithEvents TM_Name As System.Windows.Forms.Label
+    Friend WithEvents NewTMToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Reverse_Btn As System.Windows.Forms.Button
+    Friend WithEvents Delete_Btn As System.Windows.Forms.Button
+    Friend WithEvents File_Open_ProgBar As System.Windows.Forms.ProgressBar
+    Friend WithEvents GlossariesToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents OpenGlossaryToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CloseGlossaryToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TranslateToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TranslateANewWordDocumentToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents AlignPreviousTranslationsToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SettingsToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents Glossary_Name As System.Windows.Forms.Label
+    Friend WithEvents ChangeGlossaryDirectionToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SegmentationTMRulesToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents AboutHandyTranslatorToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TranslateAnMSPowerPointFileToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ImportTMToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents FromATMXFileToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents FromAnAlignedDocumentToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Arb_Seg_Text_Dir_Right_Btn As System.Windows.Forms.Button
+End Class
