@@ -36,9 +36,9 @@ Public Class Search_Form
         Dim results As String = ""
         Dim Match_Count As Integer = 0
         ' TM_counter is kept between calls, so each '>>' click continues from the segment after
-        ' the last one scanned. Scanning starts at index 1 and stops before Last_Seg_No, or once
+        ' the last one scanned. Scanning starts at index 1 and stops after Last_Seg_No, or once
         ' 200 matches are shown.
-        While TM_counter < Trjm_Form.Last_Seg_No And Match_Count < 200
+        While TM_counter <= Trjm_Form.Last_Seg_No And Match_Count < 200
             ' InStr returns 0 when there is no match, and Or treats any nonzero position as true.
             ' An empty or all-space search term matches every segment.
             If InStr(Trjm_Form.Active_TM_Eng(TM_counter), Trim(Search_TextBox.Text)) Or InStr(Trjm_Form.Active_TM_Arb(TM_counter), Trim(Search_TextBox.Text)) Then
@@ -55,7 +55,7 @@ Public Class Search_Form
         Results_Label.UseWaitCursor = False
 
         'showing that there are more results in the TM box
-        If TM_counter < Trjm_Form.Last_Seg_No Then
+        If TM_counter <= Trjm_Form.Last_Seg_No Then
             More_TM_Results_Btn.Visible = True
             Results_Label.Text = Results_Label.Text & vbCr & "  - - - - - - - -  " & vbCr & " More, Click the '>>' button." & _
             vbCr & "  - - - - - - - -  "

@@ -333,8 +333,8 @@ Partial Public Class Trjm_Form
         ReDim Active_TM_Arb(0)
 
         TM_Direction = "Original_Direction"
-        Left_Seg_Box_Label.Text = "Target"
-        Right_Seg_Box_Label.Text = "Source"
+        Left_Seg_Box_Label.Text = "Source"
+        Right_Seg_Box_Label.Text = "Target"
 
     End Sub
 

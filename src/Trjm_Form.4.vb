@@ -172,7 +172,7 @@ L0:
 
         If TM_Direction = "Original_Direction" Then
             Eng_start = 1
-            Eng_end = InStr(Eng_start, Rcrd_Buffer, vbTab)
+            Eng_end = InStr(CInt(Eng_start), Rcrd_Buffer, vbTab)
             ' A result below 2 means there is no tab (0) or the tab is the first character (1), so
             ' the line has no text before the tab and is rejected. For "ab" & vbTab & "cd" the tab
             ' is at 3, giving "ab" and "cd".
@@ -185,7 +185,7 @@ L0:
             ' In the reversed direction the Arabic text comes before the first tab. Any later tabs
             ' stay in the second field.
             Arb_start = 1
-            Arb_end = InStr(Arb_start, Rcrd_Buffer, vbTab)
+            Arb_end = InStr(CInt(Arb_start), Rcrd_Buffer, vbTab)
             If Arb_end < 2 Then GoTo L1
             Arb = Mid(Rcrd_Buffer, _
                        Arb_start, Arb_end - Arb_start)
@@ -230,7 +230,7 @@ L1:
 
         If TM_Direction = "Original_Direction" Then
             Eng_start = 1
-            Eng_end = InStr(Eng_start, Rcrd_Buffer, vbTab)
+            Eng_end = InStr(CInt(Eng_start), Rcrd_Buffer, vbTab)
             If Eng_end < 2 Then GoTo L2
             Eng = Mid(Rcrd_Buffer, Eng_start, Eng_end - Eng_start)
             Arb_start = Eng_end + 1
@@ -238,7 +238,7 @@ L1:
 
         Else
             Arb_start = 1
-            Arb_end = InStr(Arb_start, Rcrd_Buffer, vbTab)
+            Arb_end = InStr(CInt(Arb_start), Rcrd_Buffer, vbTab)
             If Arb_end < 2 Then GoTo L2
             Arb = Mid(Rcrd_Buffer, _
                        Arb_start, Arb_end - Arb_start)
@@ -537,6 +537,24 @@ L0:
         ' Any error clears the mark, so closing is not tried again.
         Application_used = ""
     End Sub
+
+    ''' <summary>
+    ''' Opens File_Spec in MS Word as the active document, starting Word first when none is held.
+    ''' Returns the document's full name, which is File_Spec on success, or "" when it could not be
+    ''' opened.
+    ''' </summary>
+    Public Function Open_MSWord(ByVal File_Spec As String) As String
+        On Error GoTo L0
+        If App Is Nothing Then
+            App = New Word.Application
+        End If
+        ' Marks the Word session as this program's, so Close_Applications saves and quits it.
+        Application_used = "MSWord"
+        App.Documents.Open(File_Spec)
+        Return App.ActiveDocument.FullName
+L0:
+        Return ""
+    End Function
 
     ''' <summary>
     ''' The title shows what is in progress and the busy cursor is set. Un_say must follow on every

@@ -47,9 +47,9 @@ Partial Public Class Trjm_Form
         ' Close_Applications runs before the memory check, so it happens even when the form then
         ' refuses to open.
         Close_Applications()
-        ' Nothing or an empty name compares below "A", so a translation memory must be loaded
+        ' Nothing or an empty name means no translation memory is open, so one must be loaded
         ' first.
-        If Active_TM < "A" Then
+        If Active_TM = "" Then
             MsgBox("You must open a translation memory first!")
             Un_say()
             Exit Sub

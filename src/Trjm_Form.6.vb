@@ -664,13 +664,17 @@ Successful_Hit:
 
         ' Any value other than "Reversed_Direction", including an empty one, becomes
         ' "Reversed_Direction".
+        ' The labels follow, so each still names the side of the TM its box shows.
         If TM_Direction = "Reversed_Direction" Then
             TM_Direction = "Original_Direction"
-
+            Left_Seg_Box_Label.Text = "Source"
+            Right_Seg_Box_Label.Text = "Target"
 
         Else
 
             TM_Direction = "Reversed_Direction"
+            Left_Seg_Box_Label.Text = "Target"
+            Right_Seg_Box_Label.Text = "Source"
         End If
 
         Swap_TM_arrays()
@@ -681,13 +685,13 @@ Successful_Hit:
     Private Sub Swap_TM_arrays()
 
 
-        Dim Temp_TM_Arr(Active_TM_Eng.Length) As String
+        Dim Temp_TM_Arr(Active_TM_Eng.Length - 1) As String
 
         Active_TM_Eng.CopyTo(Temp_TM_Arr, 0)
-        ReDim Active_TM_Eng(Active_TM_Arb.Length)
+        ReDim Active_TM_Eng(Active_TM_Arb.Length - 1)
         Active_TM_Arb.CopyTo(Active_TM_Eng, 0)
 
-        ReDim Active_TM_Arb(Temp_TM_Arr.Length)
+        ReDim Active_TM_Arb(Temp_TM_Arr.Length - 1)
         Temp_TM_Arr.CopyTo(Active_TM_Arb, 0)
         ' After the swap, Active_TM_Eng holds the other column. Search_Binary relies on its order,
         ' so the arrays are re-sorted before the next search.

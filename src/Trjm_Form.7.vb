@@ -7,12 +7,12 @@ Partial Public Class Trjm_Form
         Dim dum() As String
         ' The temporary copy keeps the English side while the English array is overwritten
         ' with the Arabic one.
-        ReDim dum(Active_Glossary_Eng.Length)
+        ReDim dum(Active_Glossary_Eng.Length - 1)
         'Swap English and Arabic
         Active_Glossary_Eng.CopyTo(dum, 0)
-        ReDim Active_Glossary_Eng(Active_Glossary_Arb.Length)
+        ReDim Active_Glossary_Eng(Active_Glossary_Arb.Length - 1)
         Active_Glossary_Arb.CopyTo(Active_Glossary_Eng, 0)
-        ReDim Active_Glossary_Arb(dum.Length)
+        ReDim Active_Glossary_Arb(dum.Length - 1)
         dum.CopyTo(Active_Glossary_Arb, 0)
         'Re_sort
         Sort_Glossary_Arrays()
@@ -24,8 +24,8 @@ Partial Public Class Trjm_Form
     Private Sub Search_Btn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Search_Btn.Click
         'Searches the TM from the current segment counter
         say("Searching ..")
-        ' Any name that sorts before "A", including an empty one, is treated as no TM open.
-        If Active_TM < "A" Then
+        ' Nothing or an empty name is treated as no TM open.
+        If Active_TM = "" Then
             MsgBox("You must open a TM first!") : Un_say() : Exit Sub
         End If
         If Search_Text_Box.Text > "" Then
@@ -125,10 +125,10 @@ Partial Public Class Trjm_Form
         'Display it on the table
         cced = 84
         row_str = ""
-        glossary_row = 0
-        ' Stops before the array's last index and after index 200, so at most 201 rows are
-        ' listed. Rows missing either side are skipped.
-        Do While glossary_row < Active_Glossary_Eng.Length - 1 And glossary_row < 201
+        glossary_row = 1
+        ' Starts after the unused slot 0 and stops after the array's last index or index 200, so
+        ' at most 200 rows are listed. Rows missing either side are skipped.
+        Do While glossary_row < Active_Glossary_Eng.Length And glossary_row < 201
             If Active_Glossary_Eng(glossary_row) > "" And Active_Glossary_Arb(glossary_row) > "" Then
                 row_str = pad_or_cut_to_specified_length(Active_Glossary_Eng(glossary_row), cced / 2) & vbTab & vbTab & pad_or_cut_to_specified_length(Active_Glossary_Arb(glossary_row), cced / 2) & vbCr
                 Open_Glossary_Form.Glossary_Display_Box.Text = Open_Glossary_Form.Glossary_Display_Box.Text & row_str
@@ -189,7 +189,7 @@ Partial Public Class Trjm_Form
 
         'Extract the record
         If Glossary_Direction = "Original_Direction" Then
-            Eng_start = 1 : Eng_end = InStr(Eng_start, Rcrd_Buffer, vbTab)
+            Eng_start = 1 : Eng_end = InStr(CInt(Eng_start), Rcrd_Buffer, vbTab)
             ' InStr returns 0 when there is no tab and 1 when the line starts with one, so
             ' both mean an empty or missing first column. For "cat" & vbTab & "x", the tab is
             ' at 4, the first column is "cat" and the second starts at 5.
@@ -197,7 +197,7 @@ Partial Public Class Trjm_Form
             Active_Glossary_Current_Eng = Mid(Rcrd_Buffer, Eng_start, Eng_end - Eng_start)
             Arb_start = Eng_end + 1 : Active_Glossary_Current_Arb = Mid(Rcrd_Buffer, Arb_start)
         Else
-            Arb_start = 1 : Arb_end = InStr(Arb_start, Rcrd_Buffer, vbTab)
+            Arb_start = 1 : Arb_end = InStr(CInt(Arb_start), Rcrd_Buffer, vbTab)
             If Arb_end < 2 Then GoTo Bad_Seg
             Active_Glossary_Current_Arb = Mid(Rcrd_Buffer, Arb_start, Arb_end - Arb_start)
             Eng_start = Arb_end + 1 : Active_Glossary_Current_Eng = Mid(Rcrd_Buffer, Eng_start)
@@ -402,6 +402,8 @@ read_error:
 
         'Read the TU's
         Dim incomplete_TUs_encountered As Boolean = False, Num_Good_TUs As Integer = 0
+        ' Read_Next_TMX_TU adds each unit after Seg_counter, so it must stand on the last TU.
+        Seg_counter = Last_Seg_No
         ' Read_Next_TMX_TU reports "Good", "Incomplete TU" or "End of file"; only the last
         ' ends the loop.
         Do Until the_unimported_text = "End of file"

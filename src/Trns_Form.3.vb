@@ -115,6 +115,37 @@ Quit_Trns_Form_Activated:
         Process_Selection()
 
     End Sub
+    ''' <summary>
+    ''' Releases the current sentence: its highlight goes and the Selection collapses to the
+    ''' sentence's start ("Backward", so the next read takes the same sentence again) or to its end
+    ''' ("Forward", so the next read goes on after it).
+    ''' </summary>
+    Sub Unread_Sentence(ByVal Direction As String)
+        Trjm_Form.App.Selection.Range.HighlightColorIndex = Word.WdColorIndex.wdNoHighlight
+        If Direction = "Backward" Then
+            Trjm_Form.App.Selection.Collapse(Word.WdCollapseDirection.wdCollapseStart)
+        Else
+            Trjm_Form.App.Selection.Collapse(Word.WdCollapseDirection.wdCollapseEnd)
+        End If
+    End Sub
+
+    Sub Go_To_Beginning_of_Current_Sentence()
+        ' Deactivate left the insertion point at the start of the sentence it released.
+        Trjm_Form.App.Selection.Collapse(Word.WdCollapseDirection.wdCollapseStart)
+    End Sub
+
+    Sub Skip_Sentence()
+        Unread_Sentence("Forward")
+        Translate_Next_Sentence()
+    End Sub
+
+    Sub Go_To_Previous_Sentence()
+        Unread_Sentence("Backward")
+        Clear_Text_Boxes()
+        Select_Backwards_Until_Beginning_Of_Previous_Sentence()
+        Process_Selection()
+    End Sub
+
     Sub Process_Selection()
 
         'Move the selection start 1 character at a time until Superscript = 0

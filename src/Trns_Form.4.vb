@@ -58,6 +58,18 @@ Partial Public Class Trns_Form
         End If
     End Function
 
+    ''' <summary>
+    ''' True when the text holds no letter (numbers, punctuation and marks only), so there is
+    ''' nothing in it to translate.
+    ''' </summary>
+    Public Function Is_Untranslatable(ByVal m_Text As String) As Boolean
+        Dim m_Counter As Integer
+        For m_Counter = 0 To Len(m_Text) - 1
+            If Char.IsLetter(m_Text, m_Counter) Then Return False
+        Next
+        Return True
+    End Function
+
     Public Function Is_Next_Sentence_New() As Boolean
         ' This function finds out whether the sentence following is a new one that requires translation
         Dim m_Range As Word.Range

@@ -141,6 +141,19 @@ Partial Public Class Trns_Form
     End Sub
 
     ''' <summary>
+    ''' Joins the array's texts, Nothing counting as empty, so "" means that no text is held.
+    ''' </summary>
+    Private Function array_to_str(ByVal m_Array() As String, ByVal Separate_With_Spaces As Boolean) As String
+        Dim m_String As String = ""
+        Dim m_Counter As Integer
+        For m_Counter = 0 To UBound(m_Array)
+            If Separate_With_Spaces And m_String > "" And m_Array(m_Counter) > "" Then m_String += " "
+            m_String += m_Array(m_Counter)
+        Next
+        Return m_String
+    End Function
+
+    ''' <summary>
     ''' Output layout: hidden red "{{", hidden blue source, hidden red "||", visible target, hidden
     ''' red "}}", then one visible space. For source "Hello" and target "Bonjour" this gives
     ''' "{{Hello||" hidden, "Bonjour" visible, "}}" hidden and " ". After Remove_Hidden_Text only
@@ -397,6 +410,31 @@ Partial Public Class Trns_Form
                 Exit Sub
             End If
             lastchar = myRange.Text.Substring(myRange.Text.Length - 1, 1)
+        Loop
+    End Sub
+    ''' <summary>
+    ''' The mirror of Skip_empty_parts: moves the Selection back over end-of-row markers, spaces,
+    ''' cell marks (Chr 7), tabs and line breaks until it stands after real text, stopping at the
+    ''' start of the document.
+    ''' </summary>
+    Public Sub Skip_empty_Parts_Backwards()
+        Dim myRange As Word.Range
+        Dim firstchar As String
+
+        Do While Trjm_Form.App.Selection.Information(Word.WdInformation.wdAtEndOfRowMarker)
+            If Trjm_Form.App.Selection.Move(Count:=-1) = 0 Then Exit Sub
+        Loop
+
+        myRange = Trjm_Form.App.Selection.Range
+        myRange.TextRetrievalMode.IncludeHiddenText = True
+        If myRange.MoveStart(Count:=-1) = 0 Then Exit Sub
+
+        firstchar = myRange.Text.Substring(0, 1)
+
+        Do While firstchar = " " Or InStr(firstchar, Chr(7)) <> 0 Or InStr(firstchar, Chr(9)) <> 0 Or InStr(firstchar, Chr(10)) <> 0 Or InStr(firstchar, Chr(13)) <> 0
+            Trjm_Form.App.Selection.Move(Count:=-1)
+            If myRange.MoveStart(Count:=-1) = 0 Then Exit Sub
+            firstchar = myRange.Text.Substring(0, 1)
         Loop
     End Sub
     ''' <summary>

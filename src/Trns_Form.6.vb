@@ -819,4 +819,219 @@ Partial Public Class Trns_Form
         Source_Box_Text_Direction = RichTextBoxSelectionAttribute.All
     End Sub
 
+    Private Sub Next_Btn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Next_Btn.Click
+        Skip_Sentence()
+    End Sub
+
+    Private Sub Previous_Btn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Previous_Btn.Click
+        Go_To_Previous_Sentence()
+    End Sub
+
+    Private Sub Languages_btn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Languages_btn.Click
+        Dim Saved_State As Boolean = Freeze_Current_Sentences_on_Deactivation_and_Activation
+
+        ' The current sentence stays read while the dialog holds the focus.
+        Freeze_Current_Sentences_on_Deactivation_and_Activation = True
+        Languages_Frm.TopLevel = True
+        Languages_Frm.TopMost = True
+        Languages_Frm.ShowDialog()
+        Me.Activate()
+        Freeze_Current_Sentences_on_Deactivation_and_Activation = Saved_State
+    End Sub
+
+    ''' <summary>
+    ''' Puts the machine translation of the source box into the target box, as the main window's
+    ''' Bing_Translator_Btn_Click does. The warning shows only when Show_Warning is True and the
+    ''' user has not turned it off. Returns False on a cancel or a failure.
+    ''' </summary>
+    Private Function Machine_Translate_Source_Box(ByVal Show_Warning As Boolean) As Boolean
+        If Show_Warning And Trjm_Form.Dont_Show_Machine_Translation_Warning_Form = False Then
+            MT_Warning.TopLevel = True
+            MT_Warning.TopMost = True
+            MT_Warning.ShowDialog()
+        Else
+            Trjm_Form.MT_Warning_Result = "OK"
+        End If
+        If Trjm_Form.MT_Warning_Result <> "OK" Then Return False
+
+        Trjm_Form.MT_Source_Text = Source_Box.Text.Trim
+        MT_Translation_Frm.TopLevel = True
+        MT_Translation_Frm.TopMost = True
+        MT_Translation_Frm.ShowDialog()
+        If Trjm_Form.MT_Warning_Result = "Failure" Then
+            Say_Message(Trjm_Form.MT_Translation_Form_Message)
+            Return False
+        End If
+        Target_Box.Text = Trjm_Form.MT_Target_Text
+        Return True
+    End Function
+
+    Private Sub Bing_Translator_Btn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Bing_Translator_Btn.Click
+        Dim Saved_State As Boolean = Freeze_Current_Sentences_on_Deactivation_and_Activation
+
+        Freeze_Current_Sentences_on_Deactivation_and_Activation = True
+        Machine_Translate_Source_Box(True)
+        Me.Activate()
+        Freeze_Current_Sentences_on_Deactivation_and_Activation = Saved_State
+    End Sub
+
+    ''' <summary>
+    ''' Translates and accepts every sentence from the current one to the end of the document,
+    ''' passing over those already translated. It stops on a cancel or a failure, and at the end of
+    ''' the document, where the sentence read next does not start after the one just done.
+    ''' </summary>
+    Private Sub Bing_Translate_All_Btn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Bing_Translate_All_Btn.Click
+        Dim Saved_State As Boolean = Freeze_Current_Sentences_on_Deactivation_and_Activation
+        Dim Show_Warning As Boolean = True
+        Dim Sentence_Start As Integer
+
+        Freeze_Current_Sentences_on_Deactivation_and_Activation = True
+        Do
+            Sentence_Start = Trjm_Form.App.Selection.Start
+            If Is_Current_Sentence_New() Then
+                If Not Machine_Translate_Source_Box(Show_Warning) Then Exit Do
+                Show_Warning = False
+                Accept_Btn_Click2(False)
+            Else
+                Skip_Sentence()
+            End If
+        Loop While Trjm_Form.App.Selection.Start > Sentence_Start
+        Me.Activate()
+        Freeze_Current_Sentences_on_Deactivation_and_Activation = Saved_State
+    End Sub
+
+    Private Sub Google_translate_btn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Google_translate_btn.Click
+        Say_Message("This part of the program is still under constrution.")
+    End Sub
+
+    Private Sub Google_Translate_All_Btn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Google_Translate_All_Btn.Click
+        Say_Message("This part of the program is still under constrution.")
+    End Sub
+
+    Private Sub Bing_Translator_Btn_MouseHover(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Bing_Translator_Btn.MouseHover
+        Btn_Description.Top = Bing_Translator_Btn.Top + 50
+        Btn_Description.Left = Bing_Translator_Btn.Left
+        Btn_Description.Visible = True
+        Btn_Description.BringToFront()
+        Btn_Description.Text = "Translate this sentence with MicrosoftTranslator (Bing)"
+    End Sub
+
+    Private Sub Bing_Translator_Btn_MouseLeave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Bing_Translator_Btn.MouseLeave
+        Btn_Description.Text = ""
+        Btn_Description.Visible = False
+        Btn_Description.SendToBack()
+    End Sub
+
+    Private Sub Bing_Translate_All_Btn_MouseHover(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Bing_Translate_All_Btn.MouseHover
+        Btn_Description.Top = Bing_Translate_All_Btn.Top + 50
+        Btn_Description.Left = Bing_Translate_All_Btn.Left
+        Btn_Description.Visible = True
+        Btn_Description.BringToFront()
+        Btn_Description.Text = "Translate all the following sentences with MicrosoftTranslator (Bing)"
+    End Sub
+
+    Private Sub Bing_Translate_All_Btn_MouseLeave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Bing_Translate_All_Btn.MouseLeave
+        Btn_Description.Text = ""
+        Btn_Description.Visible = False
+        Btn_Description.SendToBack()
+    End Sub
+
+    Private Sub Google_translate_btn_MouseHover(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Google_translate_btn.MouseHover
+        Btn_Description.Top = Google_translate_btn.Top + 50
+        Btn_Description.Left = Google_translate_btn.Left
+        Btn_Description.Visible = True
+        Btn_Description.BringToFront()
+        Btn_Description.Text = "Translate this sentence with Google Translate"
+    End Sub
+
+    Private Sub Google_translate_btn_MouseLeave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Google_translate_btn.MouseLeave
+        Btn_Description.Text = ""
+        Btn_Description.Visible = False
+        Btn_Description.SendToBack()
+    End Sub
+
+    Private Sub Google_Translate_All_Btn_MouseHover(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Google_Translate_All_Btn.MouseHover
+        Btn_Description.Top = Google_Translate_All_Btn.Top + 50
+        Btn_Description.Left = Google_Translate_All_Btn.Left
+        Btn_Description.Visible = True
+        Btn_Description.BringToFront()
+        Btn_Description.Text = "Translate all the following sentences with Google Translate"
+    End Sub
+
+    Private Sub Google_Translate_All_Btn_MouseLeave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Google_Translate_All_Btn.MouseLeave
+        Btn_Description.Text = ""
+        Btn_Description.Visible = False
+        Btn_Description.SendToBack()
+    End Sub
+
+    Private Sub Languages_btn_MouseHover(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Languages_btn.MouseHover
+        Btn_Description.Top = Languages_btn.Top + 50
+        Btn_Description.Left = Languages_btn.Left
+        Btn_Description.Visible = True
+        Btn_Description.BringToFront()
+        Btn_Description.Text = "Change language selections for machine translation."
+    End Sub
+
+    Private Sub Languages_btn_MouseLeave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Languages_btn.MouseLeave
+        Btn_Description.Text = ""
+        Btn_Description.Visible = False
+        Btn_Description.SendToBack()
+    End Sub
+
+    Private Sub Source_Box_Text_Dir_Left_Btn_MouseHover(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Source_Box_Text_Dir_Left_Btn.MouseHover
+        Btn_Description.Top = Source_Box_Text_Dir_Left_Btn.Top + 50
+        Btn_Description.Left = Source_Box_Text_Dir_Left_Btn.Left
+        Btn_Description.Visible = True
+        Btn_Description.BringToFront()
+        Btn_Description.Text = "Left align this text box"
+    End Sub
+
+    Private Sub Source_Box_Text_Dir_Left_Btn_MouseLeave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Source_Box_Text_Dir_Left_Btn.MouseLeave
+        Btn_Description.Text = ""
+        Btn_Description.Visible = False
+        Btn_Description.SendToBack()
+    End Sub
+
+    Private Sub Source_Box_Text_Dir_Right_Btn_MouseHover(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Source_Box_Text_Dir_Right_Btn.MouseHover
+        Btn_Description.Top = Source_Box_Text_Dir_Right_Btn.Top + 50
+        Btn_Description.Left = Source_Box_Text_Dir_Right_Btn.Left
+        Btn_Description.Visible = True
+        Btn_Description.BringToFront()
+        Btn_Description.Text = "Right align this text box"
+    End Sub
+
+    Private Sub Source_Box_Text_Dir_Right_Btn_MouseLeave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Source_Box_Text_Dir_Right_Btn.MouseLeave
+        Btn_Description.Text = ""
+        Btn_Description.Visible = False
+        Btn_Description.SendToBack()
+    End Sub
+
+    Private Sub Target_Box_Text_Dir_Left_Btn_MouseHover(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Target_Box_Text_Dir_Left_Btn.MouseHover
+        Btn_Description.Top = Target_Box_Text_Dir_Left_Btn.Top + 50
+        Btn_Description.Left = Target_Box_Text_Dir_Left_Btn.Left - 80
+        Btn_Description.Visible = True
+        Btn_Description.BringToFront()
+        Btn_Description.Text = "Left align this text box"
+    End Sub
+
+    Private Sub Target_Box_Text_Dir_Left_Btn_MouseLeave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Target_Box_Text_Dir_Left_Btn.MouseLeave
+        Btn_Description.Text = ""
+        Btn_Description.Visible = False
+        Btn_Description.SendToBack()
+    End Sub
+
+    Private Sub Target_Box_Text_Dir_Right_Btn_MouseHover(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Target_Box_Text_Dir_Right_Btn.MouseHover
+        Btn_Description.Top = Target_Box_Text_Dir_Right_Btn.Top + 50
+        Btn_Description.Left = Target_Box_Text_Dir_Right_Btn.Left - 80
+        Btn_Description.Visible = True
+        Btn_Description.BringToFront()
+        Btn_Description.Text = "Right align this text box"
+    End Sub
+
+    Private Sub Target_Box_Text_Dir_Right_Btn_MouseLeave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Target_Box_Text_Dir_Right_Btn.MouseLeave
+        Btn_Description.Text = ""
+        Btn_Description.Visible = False
+        Btn_Description.SendToBack()
+    End Sub
+
 End Class
