@@ -11,6 +11,11 @@ Public Class Search_Form
         More_TM_Results_Btn.Visible = False
         More_Glossary_Results_Btn.Visible = False
         Search_TextBox.Text = Trjm_Form.Text_To_Search_For
+        ' Each showing is a new search: this form keeps its counters and glossary results between
+        ' showings otherwise.
+        TM_counter = 1
+        Glossary_Counter = 1
+        Glossary_Results_Box.Text = ""
 
 
         ' ====================================================================
@@ -40,10 +45,11 @@ Public Class Search_Form
         ' 200 matches are shown.
         While TM_counter <= Trjm_Form.Last_Seg_No And Match_Count < 200
             ' InStr returns 0 when there is no match, and Or treats any nonzero position as true.
-            ' An empty or all-space search term matches every segment.
+            ' An empty or all-space search term matches every segment. Lines end in vbLf, which
+            ' Mono's RichTextBox also takes as a line break.
             If InStr(Trjm_Form.Active_TM_Eng(TM_counter), Trim(Search_TextBox.Text)) Or InStr(Trjm_Form.Active_TM_Arb(TM_counter), Trim(Search_TextBox.Text)) Then
-                Results_Label.Text = Results_Label.Text & vbCr & Trjm_Form.Active_TM_Eng(TM_counter) & vbCr & Trjm_Form.Active_TM_Arb(TM_counter) & _
-                vbCr & "  = = = = = = = = = = " & vbCr
+                Results_Label.Text = Results_Label.Text & vbLf & Trjm_Form.Active_TM_Eng(TM_counter) & vbLf & Trjm_Form.Active_TM_Arb(TM_counter) & _
+                vbLf & "  = = = = = = = = = = " & vbLf
 
                 Match_Count = Match_Count + 1
             End If
@@ -57,8 +63,8 @@ Public Class Search_Form
         'showing that there are more results in the TM box
         If TM_counter <= Trjm_Form.Last_Seg_No Then
             More_TM_Results_Btn.Visible = True
-            Results_Label.Text = Results_Label.Text & vbCr & "  - - - - - - - -  " & vbCr & " More, Click the '>>' button." & _
-            vbCr & "  - - - - - - - -  "
+            Results_Label.Text = Results_Label.Text & vbLf & "  - - - - - - - -  " & vbLf & " More, Click the '>>' button." & _
+            vbLf & "  - - - - - - - -  "
         Else
             ' A later batch with no matches also shows this message.
             If Results_Label.Text = "" Then
@@ -103,7 +109,7 @@ Public Class Search_Form
                 ' Unlike the TM box, glossary results build up across '>>' clicks. Only New Search
                 ' clears them.
                 Glossary_Results_Box.Text = Glossary_Results_Box.Text & Trjm_Form.Active_Glossary_Eng(Glossary_Counter) & vbTab & _
-                Trjm_Form.Active_Glossary_Arb(Glossary_Counter) & vbCr & vbCr
+                Trjm_Form.Active_Glossary_Arb(Glossary_Counter) & vbLf & vbLf
                 Match_Count = Match_Count + 1
 
             End If

@@ -390,12 +390,14 @@ Partial Public Class Trjm_Form
 
 
         If Source_Language = "" Then
+            Source_Language = "en"
             WriteLine(1, "en")
         Else
             WriteLine(1, Source_Language)
         End If
 
         If Target_Language = "" Then
+            Target_Language = "fr"
             WriteLine(1, "fr")
         Else
             WriteLine(1, Target_Language)

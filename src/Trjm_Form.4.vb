@@ -308,8 +308,7 @@ L2:
         Un_say()
     End Sub
 
-    Public Sub Next_Seg_Click() _
-     Handles Next_Seg.Click
+    Public Sub Next_Seg_Click()
         ' Imported segments that have not been saved leave the name empty but Seg_counter above
         ' zero, so moving between them is still allowed.
         If Active_TM = "" And Seg_counter = 0 Then

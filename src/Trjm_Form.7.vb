@@ -127,10 +127,11 @@ Partial Public Class Trjm_Form
         row_str = ""
         glossary_row = 1
         ' Starts after the unused slot 0 and stops after the array's last index or index 200, so
-        ' at most 200 rows are listed. Rows missing either side are skipped.
+        ' at most 200 rows are listed. Rows missing either side are skipped. Rows end in vbLf, which
+        ' Mono's RichTextBox also takes as a line break.
         Do While glossary_row < Active_Glossary_Eng.Length And glossary_row < 201
             If Active_Glossary_Eng(glossary_row) > "" And Active_Glossary_Arb(glossary_row) > "" Then
-                row_str = pad_or_cut_to_specified_length(Active_Glossary_Eng(glossary_row), cced / 2) & vbTab & vbTab & pad_or_cut_to_specified_length(Active_Glossary_Arb(glossary_row), cced / 2) & vbCr
+                row_str = pad_or_cut_to_specified_length(Active_Glossary_Eng(glossary_row), cced / 2) & vbTab & vbTab & pad_or_cut_to_specified_length(Active_Glossary_Arb(glossary_row), cced / 2) & vbLf
                 Open_Glossary_Form.Glossary_Display_Box.Text = Open_Glossary_Form.Glossary_Display_Box.Text & row_str
             End If
             glossary_row = glossary_row + 1

@@ -41,7 +41,7 @@ Public Class Machine_Translation_Tests
                         main.Arb_Seg.Text = "Kept"
                         Using answers As New Dialog_Answers(New Action(Of Form)(Sub(f) CType(f, MT_Warning).OK_Btn.PerformClick()), MsgBoxResult.Ok)
                             main.Bing_Translator_Btn.PerformClick()
-                            Assert.True(answers.Said("Oops!"))
+                            answers.Assert_Said("Oops!")
                         End Using
                         Assert.Equal("Kept", main.Arb_Seg.Text)
                         Assert.Equal("Failure", main.MT_Warning_Result)
@@ -71,7 +71,7 @@ Public Class Machine_Translation_Tests
                                                                                        languages.Accept_Btn.PerformClick()
                                                                                    End Sub), MsgBoxResult.Ok)
                                 main.Languages_btn.PerformClick()
-                                Assert.True(answers.Said("Please select Source and Target languages"))
+                                answers.Assert_Said("Please select Source and Target languages")
                             End Using
                             Assert.Equal("es", main.Target_Language)
                             main.Eng_Seg.Text = "The cat is small."
@@ -82,7 +82,7 @@ Public Class Machine_Translation_Tests
                             main.Target_Language = "xx"
                             Using answers As New Dialog_Answers(MsgBoxResult.Ok)
                                 main.Bing_Translator_Btn.PerformClick()
-                                Assert.True(answers.Said("No word list for en-xx"))
+                                answers.Assert_Said("No word list for en-xx")
                             End Using
                         End Sub)
         End Using

@@ -11,8 +11,7 @@ Public Class Main_Window_Tests
     Public Sub Settings_written_by_the_program_are_read_back_at_start()
         Run_Program(Sub()
                         Dim writer As New Trjm_Form()
-                        writer.Create_Ini_File_with_Default_Values()
-                        FileClose(1)
+                        writer.Read_INI_File()
                         writer.Dont_Show_Info_Waiver_Form = True
                         writer.Dont_Show_Machine_Translation_Warning_Form = True
                         writer.Segmentation_String_in_INI = "?!"
@@ -100,7 +99,7 @@ Public Class Main_Window_Tests
                         Assert.Equal("Cherry", main.Eng_Seg.Text)
                         Using answers As New Dialog_Answers(MsgBoxResult.Ok)
                             main.Next_Seg.PerformClick()
-                            Assert.True(answers.Said("This is the last record in this TM."))
+                            answers.Assert_Said("This is the last record in this TM.")
                         End Using
                         main.Previos_Seg.PerformClick()
                         Assert.Equal("2", main.Seg_Number.Text)
@@ -171,7 +170,7 @@ Public Class Main_Window_Tests
                         main.Arb_Seg.Text = "Azur"
                         Using answers As New Dialog_Answers(MsgBoxResult.No)
                             main.Next_Seg.PerformClick()
-                            Assert.True(answers.Said("Save as a new Translation Unit?"))
+                            answers.Assert_Said("Save as a new Translation Unit?")
                         End Using
                         Assert.Equal("Azur", main.Active_TM_Arb(1))
                         Assert.Equal(2L, main.Last_Seg_No)
@@ -274,7 +273,7 @@ Public Class Main_Window_Tests
                         main.Search_Text_Box.Text = "text"
                         Using answers As New Dialog_Answers(MsgBoxResult.Ok)
                             main.Search_Btn.PerformClick()
-                            Assert.True(answers.Said("You must open a TM first!"))
+                            answers.Assert_Said("You must open a TM first!")
                         End Using
 
                         Open_TM(main, "Some text" & vbTab & "Du texte")
@@ -343,7 +342,7 @@ Public Class Main_Window_Tests
                                             "<TU>", "<seg l=""en""> Left alone.", "</TRU>", "</body>")
                         Using answers As New Dialog_Answers(MsgBoxResult.Ok, tmx, MsgBoxResult.Ok)
                             main.FromATMXFileToolStripMenuItem.PerformClick()
-                            Assert.True(answers.Said("Unimported_Segments_1.txt"))
+                            answers.Assert_Said("Unimported_Segments_1.txt")
                         End Using
                         Assert.Equal(4L, main.Last_Seg_No)
                         Assert.Equal(New String() {Nothing, "Good morning.", "Maybe", "Thank you.", "Yes"}, main.Active_TM_Eng)
@@ -367,8 +366,8 @@ Public Class Main_Window_Tests
                         Using answers As New Dialog_Answers(MsgBoxResult.Ok, MsgBoxResult.Ok)
                             main.TranslateAnMSPowerPointFileToolStripMenuItem.PerformClick()
                             main.Google_translate_btn.PerformClick()
-                            Assert.True(answers.Said("This part of the program is still under Construction."))
-                            Assert.True(answers.Said("This part of the program is still under constrution."))
+                            answers.Assert_Said("This part of the program is still under Construction.")
+                            answers.Assert_Said("This part of the program is still under constrution.")
                         End Using
                     End Sub)
     End Sub
@@ -417,7 +416,7 @@ Public Class Main_Window_Tests
 
                         Using answers As New Dialog_Answers(MsgBoxResult.Yes)
                             main.ExitToolStripMenuItem.PerformClick()
-                            Assert.True(answers.Said("Additions/changes have been made to the TM."))
+                            answers.Assert_Said("Additions/changes have been made to the TM.")
                         End Using
                         Assert.False(main.Visible)
                         Assert.Equal("""Linear""", Lines_Of("HandyTranslator.ini")(12))

@@ -25,7 +25,6 @@ Friend Module Program_Session
                                          failure = ex
                                      Finally
                                          If My.Forms.Trjm_Form.App IsNot Nothing Then My.Forms.Trjm_Form.App.Quit(Microsoft.Office.Interop.Word.WdSaveOptions.wdDoNotSaveChanges)
-                                         FileClose()
                                          For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
                                              f.Dispose()
                                          Next
@@ -52,8 +51,7 @@ Friend Module Program_Session
     ''' </summary>
     Friend Function Start_Main_Window() As Trjm_Form
         Dim main As Trjm_Form = My.Forms.Trjm_Form
-        main.Create_Ini_File_with_Default_Values()
-        FileClose(1)
+        main.Read_INI_File()
         main.Dont_Show_Info_Waiver_Form = True
         main.Write_INI_File()
         main.Show()
@@ -96,16 +94,25 @@ Friend Class Dialog_Answers
     Private WithEvents Poll As New System.Windows.Forms.Timer With {.Interval = 50}
     Friend ReadOnly Messages As New List(Of String)
     Friend ReadOnly Unanswered As New List(Of String)
+    ' Only the newest set answers, so a dialog's answer may use a set of its own.
+    Private Shared Current As Dialog_Answers
+    Private ReadOnly Previous As Dialog_Answers
 
     Friend Sub New(ByVal ParamArray answers() As Object)
         For Each answer In answers
             Me.Answers.Enqueue(answer)
         Next
+        Previous = Current
+        Current = Me
         Poll.Start()
     End Sub
 
     Private Sub Poll_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles Poll.Tick
-        Dim dialog As Form = Application.OpenForms.Cast(Of Form)().LastOrDefault(Function(f) f.Modal AndAlso f.Visible AndAlso Not Handled.Contains(f))
+        If Current IsNot Me Then Exit Sub
+        ' A dialog that closed may be shown again (Mono reuses its file dialog's form).
+        Handled.RemoveWhere(Function(f) Not f.Visible)
+        ' MT_Translation_Frm closes itself once the service has answered.
+        Dim dialog As Form = Application.OpenForms.Cast(Of Form)().LastOrDefault(Function(f) f.Modal AndAlso f.Visible AndAlso Not Handled.Contains(f) AndAlso Not TypeOf f Is MT_Translation_Frm)
         If dialog Is Nothing Then Exit Sub
         Handled.Add(dialog)
         Dim message As String = Message_Of(dialog)
@@ -134,7 +141,13 @@ Friend Class Dialog_Answers
             Next
             dialog.Controls.OfType(Of Button)().First(Function(b) b.Text = "Open" Or b.Text = "Save").PerformClick()
         Else
-            CType(answer, Action(Of Form))(dialog)
+            ' This tick is busy until the action returns, so a timer of its own answers the
+            ' dialogs that the action opens.
+            Using inner As New System.Windows.Forms.Timer With {.Interval = 50}
+                AddHandler inner.Tick, AddressOf Poll_Tick
+                inner.Start()
+                CType(answer, Action(Of Form))(dialog)
+            End Using
         End If
     End Sub
 
@@ -148,15 +161,16 @@ Friend Class Dialog_Answers
     End Function
 
     ''' <summary>
-    ''' True when some message box's text holds the given text.
+    ''' Fails unless some message box's text holds the given text.
     ''' </summary>
-    Friend Function Said(ByVal text As String) As Boolean
-        Return Messages.Any(Function(m) m.Contains(text))
-    End Function
+    Friend Sub Assert_Said(ByVal text As String)
+        Assert.True(Messages.Any(Function(m) m.Contains(text)), "No message said """ & text & """; they said: " & String.Join(" | ", Messages))
+    End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
         Poll.Stop()
         Poll.Dispose()
+        Current = Previous
         If Failures.Count > 0 Then Throw New Exception("A dialog's answer failed: " & Failures(0).Message, Failures(0))
         Assert.True(Unanswered.Count = 0, "Dialogs left unanswered: " & String.Join(" | ", Unanswered))
         Assert.True(Answers.Count = 0, Answers.Count & " answers were not used.")
