@@ -196,7 +196,7 @@ Label1:
         ' Word's Sentences collection is 1-based, so index 0 of Src stays unused and the array
         ' indexes match the table row numbers.
         indx = 1
-        Do While indx < App.ActiveDocument.Sentences.Count
+        Do While indx <= App.ActiveDocument.Sentences.Count
             Osstr = LTrim(Trim(m_Sentence))
             m_Sentence = App.ActiveDocument.Sentences(indx).Text
             seg_clean()
@@ -215,7 +215,7 @@ Label1:
         Open_MSWord(Trg_file)
 
         indx = 1
-        Do While indx < App.ActiveDocument.Sentences.Count
+        Do While indx <= App.ActiveDocument.Sentences.Count
             Osstr = LTrim(Trim(m_Sentence))
             m_Sentence = App.ActiveDocument.Sentences(indx).Text
             seg_clean()
@@ -308,8 +308,9 @@ Label1:
                 Last_Seg_No = Last_Seg_No + 1
                 ReDim Preserve Active_TM_Eng(Last_Seg_No)
                 ReDim Preserve Active_TM_Arb(Last_Seg_No)
-                Active_TM_Eng(Last_Seg_No) = App.ActiveDocument.Tables(1).Rows(indx).Cells(1).Range.Text
-                Active_TM_Arb(Last_Seg_No) = App.ActiveDocument.Tables(1).Rows(indx).Cells(2).Range.Text
+                ' A cell's text ends with its end-of-cell mark, Chr(13) & Chr(7), which is no part of the TU.
+                Active_TM_Eng(Last_Seg_No) = Replace(App.ActiveDocument.Tables(1).Rows(indx).Cells(1).Range.Text, vbCr & Chr(7), "")
+                Active_TM_Arb(Last_Seg_No) = Replace(App.ActiveDocument.Tables(1).Rows(indx).Cells(2).Range.Text, vbCr & Chr(7), "")
                 Osstr = App.ActiveDocument.Tables(1).Rows(indx).Cells(1).Range.Text & " || " & App.ActiveDocument.Tables(1).Rows(indx).Cells(2).Range.Text
             End If
             indx = indx + 1

@@ -479,6 +479,8 @@ Move_To_Next_Sentence:
             'Check for ending of Bookmark chars "}}" i.e. of a non-text item 
             'if the non-text item occurs in the middle of the current sentence, omit it from the translated sentence, and then move the insertion pointer .End past it
             If InStr(W_Range.Text, "}}") Then
+                ' The pair's closing marker starts here.
+                Dim Closing_Marker As Integer = W_Range.Start
                 ' The search for the opening "{{" reaches back at most 1000 characters; a marker
                 ' farther away is not found.
                 W_Range.MoveStartUntil("{{", -1000)
@@ -487,9 +489,9 @@ Move_To_Next_Sentence:
                 While InStr(W_Range.Text, Chr(7)) > 0
                     W_Range.MoveStart()
                 End While
-                ' Mirror of the forward check: the last two characters ("}}") are ignored, and the
-                ' start advances past any further closing marker inside.
-                W2_Range.SetRange(W_Range.Start, W_Range.End - 2)
+                ' Mirror of the forward check: the closing marker and what follows it are ignored,
+                ' and the start advances past any further closing marker inside.
+                W2_Range.SetRange(W_Range.Start, Closing_Marker)
                 If InStr(W2_Range.Text, "}}") > 0 Then
                     While InStr(W2_Range.Text, "}}")
                         If W_Range.MoveStart() = 0 Then

@@ -70,6 +70,26 @@ Friend Module Program_Session
     End Function
 
     ''' <summary>
+    ''' Opens a document through Translate > Translate an MSWord Document and runs in_window in the
+    ''' translation window, which in_window leaves open or closes.
+    ''' </summary>
+    Friend Sub Translate_Document(ByVal main As Trjm_Form, ByVal document As String, ByVal in_window As Action(Of Trns_Form))
+        Using answers As New Dialog_Answers(document, New Action(Of Form)(Sub(f)
+                                                                             in_window(CType(f, Trns_Form))
+                                                                             If f.Visible Then CType(f, Trns_Form).End_Btn.PerformClick()
+                                                                         End Sub))
+            main.TranslateANewWordDocumentToolStripMenuItem.PerformClick()
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' The document's text as the translation window sees it, hidden text included.
+    ''' </summary>
+    Friend Function Document_Text() As String
+        Return My.Forms.Trjm_Form.App.ActiveDocument.Range.Text
+    End Function
+
+    ''' <summary>
     ''' Raises a control's MouseHover (or, with Leave True, its MouseLeave) as the pointer would.
     ''' </summary>
     Friend Sub Hover(ByVal target As Control, Optional ByVal Leave As Boolean = False)
