@@ -124,6 +124,8 @@ Friend Class Dialog_Answers
         Next
         Previous = Current
         Current = Me
+        ' Dialogs already open (such as the one whose answer made this set) are not for this set.
+        Handled.UnionWith(Application.OpenForms.Cast(Of Form)())
         Poll.Start()
     End Sub
 
