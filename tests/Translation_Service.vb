@@ -8,6 +8,9 @@ Friend Class Translation_Service
     Private ReadOnly Service As Process
 
     Friend Sub New()
+        ' The test host's few pool threads are mostly waiting; the service client needs free ones
+        ' to finish its calls in time.
+        Threading.ThreadPool.SetMinThreads(16, 16)
         Dim folder As New DirectoryInfo(AppDomain.CurrentDomain.BaseDirectory)
         While Not Directory.Exists(Path.Combine(folder.FullName, "stubs"))
             folder = folder.Parent
@@ -22,5 +25,7 @@ Friend Class Translation_Service
     Public Sub Dispose() Implements IDisposable.Dispose
         Service.Kill()
         Service.WaitForExit()
+        ' The connections kept open to the service that ended would otherwise be tried again.
+        Net.ServicePointManager.FindServicePoint(New Uri("http://localhost:8733/LanguageService")).CloseConnectionGroup("")
     End Sub
 End Class
