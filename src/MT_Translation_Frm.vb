@@ -3,6 +3,10 @@ Imports WindowsApplication1.BingTranslatorService
 Public Class MT_Translation_Frm
     Private Sub MT_Translation_Frm_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Me.Visible = True
+        ' Under Mono the client ends its call through this window's synchronization context, which
+        ' is busy waiting for that call until it times out, so the call is made without it.
+        Dim Window_Context As System.Threading.SynchronizationContext = System.Threading.SynchronizationContext.Current
+        System.Threading.SynchronizationContext.SetSynchronizationContext(Nothing)
         Try
 
             Dim Property1 As New LanguageServiceClient
@@ -24,6 +28,8 @@ Public Class MT_Translation_Frm
             ' Cleared so a failed call never leaves an earlier translation in place.
             Trjm_Form.MT_Target_Text = ""
 
+        Finally
+            System.Threading.SynchronizationContext.SetSynchronizationContext(Window_Context)
         End Try
 
         Me.Close()

@@ -1,16 +1,20 @@
+Imports Xunit.Abstractions
+Imports Xunit.Sdk
+
 ''' <summary>
-''' Starts the translation stand-in (stubs/Translator, built by the README's test command) for a
-''' test, and stops it when disposed.
+''' The translation stand-in (stubs/Translator, built by the README's test command), started by
+''' the first test of a class that needs it and stopped after the class's tests, which By_Name
+''' runs so that those needing no stand-in come first.
 ''' </summary>
-Friend Class Translation_Service
+Public Class Translation_Service
     Implements IDisposable
 
-    Private ReadOnly Service As Process
+    Private Service As Process
 
-    Friend Sub New()
-        ' The test host's few pool threads are mostly waiting; the service client needs free ones
-        ' to finish its calls in time.
-        Threading.ThreadPool.SetMinThreads(16, 16)
+    Friend Sub Start()
+        If Service IsNot Nothing Then Exit Sub
+        Net.ServicePointManager.Expect100Continue = False
+        Net.ServicePointManager.FindServicePoint(New Uri("http://localhost:8733/LanguageService")).Expect100Continue = False
         Dim folder As New DirectoryInfo(AppDomain.CurrentDomain.BaseDirectory)
         While Not Directory.Exists(Path.Combine(folder.FullName, "stubs"))
             folder = folder.Parent
@@ -23,9 +27,19 @@ Friend Class Translation_Service
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
-        Service.Kill()
-        Service.WaitForExit()
-        ' The connections kept open to the service that ended would otherwise be tried again.
-        Net.ServicePointManager.FindServicePoint(New Uri("http://localhost:8733/LanguageService")).CloseConnectionGroup("")
+        If Service IsNot Nothing Then Service.Kill()
     End Sub
+
+End Class
+
+''' <summary>
+''' Runs a class's tests in the order of their names, so that those named
+''' Failure_without_the_service_... run before the translation stand-in is started.
+''' </summary>
+Public Class By_Name
+    Implements ITestCaseOrderer
+
+    Public Function OrderTestCases(Of TTestCase As ITestCase)(ByVal testCases As IEnumerable(Of TTestCase)) As IEnumerable(Of TTestCase) Implements ITestCaseOrderer.OrderTestCases
+        Return testCases.OrderBy(Function(t) t.TestMethod.Method.Name)
+    End Function
 End Class

@@ -232,49 +232,6 @@ Public Class Translation_Window_Tests
     End Sub
 
     <Fact>
-    Public Sub Translate_this_sentence_and_translate_all_through_the_service()
-        Using service As New Translation_Service()
-            Run_Program(Sub()
-                            Dim main = Start_Main_Window()
-                            Open_TM(main, "Yes" & vbTab & "Oui")
-                            Dim letter = Work_File("letter.txt", "This house is red. {{Good morning.||Bonjour.}} The cat is small.", "Hello world.")
-                            Translate_Document(main, letter, Sub(window)
-                                                                 Using answers As New Dialog_Answers(New Action(Of Form)(Sub(f) CType(f, MT_Warning).OK_Btn.PerformClick()))
-                                                                     window.Bing_Translator_Btn.PerformClick()
-                                                                 End Using
-                                                                 Assert.Equal("Ce maison est rouge.", window.Target_Box.Text)
-                                                                 Assert.Equal("This house is red.", window.Source_Box.Text.Trim)
-
-                                                                 ' The warning shows once; the translated pair is passed over.
-                                                                 Using answers As New Dialog_Answers(New Action(Of Form)(Sub(f) CType(f, MT_Warning).OK_Btn.PerformClick()))
-                                                                     window.Bing_Translate_All_Btn.PerformClick()
-                                                                 End Using
-                                                             End Sub)
-                            Assert.Equal("{{This house is red.||Ce maison est rouge.}} {{Good morning.||Bonjour.}} {{The cat is small.||Le chat est petit.}} " & vbCr &
-                                         "{{Hello world.||Bonjour monde.}} " & vbCr, Document_Text())
-                            Assert.Contains("Le chat est petit.", main.Active_TM_Arb)
-                        End Sub)
-        End Using
-    End Sub
-
-    <Fact>
-    Public Sub Translate_all_stops_when_the_service_fails()
-        Run_Program(Sub()
-                        Dim main = Start_Main_Window()
-                        Open_TM(main, "Yes" & vbTab & "Oui")
-                        main.Dont_Show_Machine_Translation_Warning_Form = True
-                        Translate_Document(main, Work_File("letter.txt", "This house is red. The cat is small."), Sub(window)
-                                                                                                                      Using answers As New Dialog_Answers(MsgBoxResult.Ok)
-                                                                                                                          window.Bing_Translate_All_Btn.PerformClick()
-                                                                                                                          answers.Assert_Said("Oops!")
-                                                                                                                      End Using
-                                                                                                                      Assert.Equal("This house is red.", window.Source_Box.Text.Trim)
-                                                                                                                  End Sub)
-                        Assert.Equal("This house is red. The cat is small." & vbCr, Document_Text())
-                    End Sub)
-    End Sub
-
-    <Fact>
     Public Sub Languages_Google_and_the_hints_of_the_translation_window()
         Run_Program(Sub()
                         Dim main = Start_Main_Window()
