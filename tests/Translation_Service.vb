@@ -13,8 +13,6 @@ Public Class Translation_Service
 
     Friend Sub Start()
         If Service IsNot Nothing Then Exit Sub
-        Net.ServicePointManager.Expect100Continue = False
-        Net.ServicePointManager.FindServicePoint(New Uri("http://localhost:8733/LanguageService")).Expect100Continue = False
         Dim folder As New DirectoryInfo(AppDomain.CurrentDomain.BaseDirectory)
         While Not Directory.Exists(Path.Combine(folder.FullName, "stubs"))
             folder = folder.Parent
