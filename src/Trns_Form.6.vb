@@ -286,13 +286,13 @@ Partial Public Class Trns_Form
 
     ''' <summary>
     ''' The four keypressed handlers, for the form and for each text box, map the same keys and must
-    ''' be kept in step. Enter and Escape are marked handled so the boxes do not also act on them;
-    ''' PageUp and PageDown re-activate this form after moving.
+    ''' be kept in step. Enter and Escape are marked handled and their key press suppressed, so the
+    ''' boxes do not also act on them; PageUp and PageDown re-activate this form after moving.
     ''' </summary>
     Private Sub keypressed(ByVal o As Object, ByVal e As KeyEventArgs) Handles Me.KeyDown
         Select Case e.KeyCode
             Case Keys.Enter
-                e.Handled = True
+                e.SuppressKeyPress = True
                 Accept_Btn_Click2(False)
 
             Case Keys.PageDown
@@ -302,7 +302,7 @@ Partial Public Class Trns_Form
                 Go_To_Previous_Sentence()
                 Activate()
             Case Keys.Escape
-                e.Handled = True
+                e.SuppressKeyPress = True
                 end_translation()
         End Select
     End Sub
@@ -310,7 +310,7 @@ Partial Public Class Trns_Form
     Private Sub keypressed_in_Source_Box(ByVal o As Object, ByVal e As KeyEventArgs) Handles Source_Box.KeyDown
         Select Case e.KeyCode
             Case Keys.Enter
-                e.Handled = True
+                e.SuppressKeyPress = True
                 Accept_Btn_Click2(False)
             Case Keys.PageDown
                 Skip_Sentence()
@@ -319,7 +319,7 @@ Partial Public Class Trns_Form
                 Go_To_Previous_Sentence()
                 Activate()
             Case Keys.Escape
-                e.Handled = True
+                e.SuppressKeyPress = True
                 end_translation()
         End Select
     End Sub
@@ -327,7 +327,7 @@ Partial Public Class Trns_Form
     Private Sub keypressed_in_Target_Box(ByVal o As Object, ByVal e As KeyEventArgs) Handles Target_Box.KeyDown
         Select Case e.KeyCode
             Case Keys.Enter
-                e.Handled = True
+                e.SuppressKeyPress = True
                 Accept_Btn_Click2(False)
 
             Case Keys.PageDown
@@ -337,7 +337,7 @@ Partial Public Class Trns_Form
                 Go_To_Previous_Sentence()
                 Activate()
             Case Keys.Escape
-                e.Handled = True
+                e.SuppressKeyPress = True
                 end_translation()
         End Select
 
@@ -347,7 +347,7 @@ Partial Public Class Trns_Form
 
         Select Case e.KeyCode
             Case Keys.Enter
-                e.Handled = True
+                e.SuppressKeyPress = True
                 Accept_Btn_Click2(False)
             Case Keys.PageDown
                 Skip_Sentence()
@@ -356,7 +356,7 @@ Partial Public Class Trns_Form
                 Go_To_Previous_Sentence()
                 Activate()
             Case Keys.Escape
-                e.Handled = True
+                e.SuppressKeyPress = True
                 end_translation()
         End Select
     End Sub

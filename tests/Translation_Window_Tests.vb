@@ -10,11 +10,14 @@ Public Class Translation_Window_Tests
                                                   "The house is big and red." & vbTab & "La maison est grande et rouge."}
 
     ''' <summary>
-    ''' Presses a key in the target box, where the translator types.
+    ''' Presses a key in the target box, where the translator types: the key goes down, and what
+    ''' it types (Enter's line break) follows unless the key down suppressed it.
     ''' </summary>
     Private Shared Sub Press(ByVal window As Trns_Form, ByVal key As Keys)
-        Dim handler = GetType(Control).GetMethod("OnKeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
-        handler.Invoke(window.Target_Box, New Object() {New KeyEventArgs(key)})
+        Dim handler = GetType(Control).GetMethod("WndProc", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+        Dim box As Control = window.Target_Box
+        handler.Invoke(box, New Object() {Message.Create(box.Handle, &H100, New IntPtr(key), IntPtr.Zero)})
+        If key = Keys.Enter Then handler.Invoke(box, New Object() {Message.Create(box.Handle, &H102, New IntPtr(13), IntPtr.Zero)})
     End Sub
 
     <Fact>
@@ -81,6 +84,18 @@ Public Class Translation_Window_Tests
                         ' Leaving Word saves the document with its markers.
                         main.Close_Applications()
                         Assert.StartsWith("{{A new sentence here.||Une phrase nouvelle.}} Good morning.", File.ReadAllText(letter))
+                    End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Enter_accepts_without_typing_a_line_break()
+        Run_Program(Sub()
+                        Dim main = Start_Main_Window()
+                        Open_TM(main, Memory)
+                        Translate_Document(main, Work_File("letter.txt", "Good morning. The house is big."), Sub(window)
+                                                                                                                  Press(window, Keys.Enter)
+                                                                                                                  Assert.Equal("La maison est grande.", window.Target_Box.Text)
+                                                                                                              End Sub)
                     End Sub)
     End Sub
 
