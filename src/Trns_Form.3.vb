@@ -479,8 +479,6 @@ Move_To_Next_Sentence:
             'Check for ending of Bookmark chars "}}" i.e. of a non-text item 
             'if the non-text item occurs in the middle of the current sentence, omit it from the translated sentence, and then move the insertion pointer .End past it
             If InStr(W_Range.Text, "}}") Then
-                ' The pair's closing marker starts here.
-                Dim Closing_Marker As Integer = W_Range.Start
                 ' The search for the opening "{{" reaches back at most 1000 characters; a marker
                 ' farther away is not found.
                 W_Range.MoveStartUntil("{{", -1000)
@@ -489,16 +487,19 @@ Move_To_Next_Sentence:
                 While InStr(W_Range.Text, Chr(7)) > 0
                     W_Range.MoveStart()
                 End While
-                ' Mirror of the forward check: the closing marker and what follows it are ignored,
-                ' and the start advances past any further closing marker inside.
-                W2_Range.SetRange(W_Range.Start, Closing_Marker)
+                ' Mirror of the forward check: the last two characters aside, a "}}" inside means
+                ' that text follows the pair, so the start advances past the "}}" and only that
+                ' text is read.
+                W2_Range.SetRange(W_Range.Start, W_Range.End - 2)
                 If InStr(W2_Range.Text, "}}") > 0 Then
-                    While InStr(W2_Range.Text, "}}")
+                    While InStr(W_Range.Text, "}}")
                         If W_Range.MoveStart() = 0 Then
                             Exit While
                         End If
                     End While
                     W_Range.MoveStart()
+                    ' The space Insert_Translation writes after a pair stays with the pair.
+                    If W_Range.Text.Substring(0, 1) = " " Then W_Range.MoveStart()
                 End If
 
                 Exit While

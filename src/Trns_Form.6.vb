@@ -303,7 +303,7 @@ Partial Public Class Trns_Form
                 Activate()
             Case Keys.Escape
                 e.SuppressKeyPress = True
-                end_translation()
+                Close_Trns_Form_Normally()
         End Select
     End Sub
 
@@ -320,7 +320,7 @@ Partial Public Class Trns_Form
                 Activate()
             Case Keys.Escape
                 e.SuppressKeyPress = True
-                end_translation()
+                Close_Trns_Form_Normally()
         End Select
     End Sub
 
@@ -338,7 +338,7 @@ Partial Public Class Trns_Form
                 Activate()
             Case Keys.Escape
                 e.SuppressKeyPress = True
-                end_translation()
+                Close_Trns_Form_Normally()
         End Select
 
     End Sub
@@ -357,7 +357,7 @@ Partial Public Class Trns_Form
                 Activate()
             Case Keys.Escape
                 e.SuppressKeyPress = True
-                end_translation()
+                Close_Trns_Form_Normally()
         End Select
     End Sub
 
@@ -420,7 +420,7 @@ Partial Public Class Trns_Form
         Btn_Description.SendToBack()
     End Sub
 
-    Private Sub Trns_Form_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs)
+    Private Sub Trns_Form_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
 
         end_translation()
 
@@ -684,7 +684,7 @@ Partial Public Class Trns_Form
     ''' Stores the three boxes' font names and sizes in Trjm_Form. CInt rounds to the nearest even
     ''' integer on a tie, so size 10.5 is stored as 10 and 11.5 as 12.
     ''' </summary>
-    Private Sub Trns_Form_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs)
+    Private Sub Trns_Form_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
         Trjm_Form.Source_Segment_Display_Font_Name = Source_Box.Font.Name
         Trjm_Form.Source_Segment_Display_Font_Size = CInt(Source_Box.Font.Size)
 

@@ -88,14 +88,17 @@ Public Class Translation_Window_Tests
     End Sub
 
     <Fact>
-    Public Sub Enter_accepts_without_typing_a_line_break()
+    Public Sub Enter_accepts_without_typing_a_line_break_and_Esc_exits()
         Run_Program(Sub()
                         Dim main = Start_Main_Window()
                         Open_TM(main, Memory)
                         Translate_Document(main, Work_File("letter.txt", "Good morning. The house is big."), Sub(window)
                                                                                                                   Press(window, Keys.Enter)
                                                                                                                   Assert.Equal("La maison est grande.", window.Target_Box.Text)
+                                                                                                                  Press(window, Keys.Escape)
+                                                                                                                  Assert.False(window.Visible)
                                                                                                               End Sub)
+                        Assert.True(main.Visible)
                     End Sub)
     End Sub
 
@@ -104,25 +107,30 @@ Public Class Translation_Window_Tests
         Run_Program(Sub()
                         Dim main = Start_Main_Window()
                         Open_TM(main, Memory)
-                        Dim letter = Work_File("letter.txt", "Good morning. One more line. Two more lines. Three.")
+                        Dim letter = Work_File("letter.txt", "Good morning. The house is big. Two more lines. Three.")
                         Translate_Document(main, letter, Sub(window)
                                                              Press(window, Keys.Enter)
-                                                             Assert.Equal("One more line.", window.Source_Box.Text.Trim)
+                                                             Assert.Equal("The house is big.", window.Source_Box.Text.Trim)
                                                              Press(window, Keys.PageDown)
                                                              Assert.Equal("Two more lines.", window.Source_Box.Text.Trim)
                                                              window.Next_Btn.PerformClick()
                                                              Assert.Equal("Three.", window.Source_Box.Text.Trim)
                                                              Press(window, Keys.PageUp)
                                                              Assert.Equal("Two more lines.", window.Source_Box.Text.Trim)
-                                                             ' The sentence after a translated pair is read back with it.
+                                                             ' A skipped sentence after a translated pair is read without the pair.
                                                              window.Previous_Btn.PerformClick()
-                                                             Assert.Equal("Good morning.", window.Source_Box.Text)
-                                                             Assert.Equal("Bonjour.", window.Target_Box.Text)
-                                                             Assert.True(window.Accept_and_Update_Btn.Visible)
-                                                             window.Next_Btn.PerformClick()
+                                                             Assert.Equal("The house is big.", window.Source_Box.Text.Trim)
+                                                             Assert.Equal("100%", window.Result_Btn.Text)
+                                                             Press(window, Keys.Enter)
                                                              Assert.Equal("Two more lines.", window.Source_Box.Text.Trim)
+                                                             ' Right after a translated pair, the pair is read.
+                                                             window.Previous_Btn.PerformClick()
+                                                             Assert.Equal("The house is big.", window.Source_Box.Text)
+                                                             Assert.Equal("La maison est grande.", window.Target_Box.Text)
+                                                             Assert.True(window.Accept_and_Update_Btn.Visible)
                                                          End Sub)
-                        Assert.Equal("{{Good morning.||Bonjour.}} One more line. Two more lines. Three." & vbCr, Document_Text())
+                        Assert.StartsWith("{{Good morning.||Bonjour.}} {{The house is big.||La maison est grande.}} ", Document_Text())
+                        Assert.EndsWith(" Two more lines. Three." & vbCr, Document_Text())
                     End Sub)
     End Sub
 
@@ -193,6 +201,7 @@ Public Class Translation_Window_Tests
                                                              Assert.Equal(12.0F, markers.Font.Size)
                                                              window.Show_Source_Btn.PerformClick()
                                                              Assert.Equal(1.0F, markers.Font.Size)
+                                                             window.Source_Box.Font = New System.Drawing.Font(window.Source_Box.Font.FontFamily, 17.0F)
                                                              Using answers As New Dialog_Answers(MsgBoxResult.Ok, MsgBoxResult.Ok)
                                                                  window.Clean_Up_Btn.PerformClick()
                                                                  answers.Assert_Said("All hidden text has been removed from the document.")
@@ -201,6 +210,9 @@ Public Class Translation_Window_Tests
                                                          End Sub)
                         Assert.True(main.Visible)
                         Assert.Equal("Bonjour. The house is big." & vbCr, Document_Text())
+                        ' Closing the window, here by Clean Up, keeps its fonts for the settings file.
+                        main.ToolStripMenuItem1.PerformClick()
+                        Assert.Equal(""" 17""", File.ReadAllLines("HandyTranslator.ini")(4))
                     End Sub)
     End Sub
 
@@ -241,8 +253,13 @@ Public Class Translation_Window_Tests
                             main.FromAnAlignedDocumentToolStripMenuItem.PerformClick()
                             answers.Assert_Said(" 3 TU's were successfully imported into the current TM.")
                         End Using
-                        Assert.Equal(New String() {Nothing, "Yes", "Good morning.", "The house is big.", "Thank you."}, main.Active_TM_Eng)
-                        Assert.Equal(New String() {Nothing, "Oui", "Bonjour.", "La maison est grande.", "Merci."}, main.Active_TM_Arb)
+                        ' A table's last row is read too; the TM is sorted after the import.
+                        Using answers As New Dialog_Answers(MsgBoxResult.Ok, Work_File("row.doc", "See you tomorrow." & Chr(7) & "A demain." & Chr(7)), MsgBoxResult.Ok)
+                            main.FromAnAlignedDocumentToolStripMenuItem.PerformClick()
+                            answers.Assert_Said(" 1 TU's were successfully imported into the current TM.")
+                        End Using
+                        Assert.Equal(New String() {Nothing, "Good morning.", "See you tomorrow.", "Thank you.", "The house is big.", "Yes"}, main.Active_TM_Eng)
+                        Assert.Equal(New String() {Nothing, "Bonjour.", "A demain.", "Merci.", "La maison est grande.", "Oui"}, main.Active_TM_Arb)
                     End Sub)
     End Sub
 
