@@ -342,6 +342,7 @@ Partial Public Class Trjm_Form
         Dim FreeFileNumber As Integer
         Dim text1 As String
         Dim line As Object
+        Dim Shown_Eng As String = Eng, Shown_Arb As String = Arb
 
         FreeFileNumber = FreeFile()
 
@@ -396,8 +397,8 @@ Partial Public Class Trjm_Form
         line = 0
         While line < Active_TM_Eng.Length - 1
             line = line + 1
-            ' This loop reuses the form fields Eng and Arb, which afterwards hold the last pair
-            ' written.
+            ' This loop reuses the form fields Eng and Arb; the pair on screen is put back in them
+            ' afterwards.
             Eng = LTrim(Trim(Active_TM_Eng(line)))
             Arb = LTrim(Trim(Active_TM_Arb(line)))
             ' The string comparison skips pairs where either side is empty or a single space, so
@@ -421,6 +422,7 @@ Partial Public Class Trjm_Form
                 PrintLine(FreeFileNumber, text1)
             End If
         End While
+        Eng = Shown_Eng : Arb = Shown_Arb
 
         On Error GoTo CannotSave
         FileClose(1)

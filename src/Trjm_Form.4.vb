@@ -148,6 +148,8 @@ L0:
         FileClose(1)
 
         Sort_Arrays()
+        ' The sorted TU at Seg_counter, the number shown, is put in the boxes.
+        Load_and_Display_TU()
 
         File_Open_ProgBar.Visible = False
         Display_TM_Details()

@@ -179,7 +179,7 @@ Partial Public Class Trjm_Form
         Dim added_seg As Boolean
 
         Dim save_eng_seg As String, save_arb_seg As String
-        save_eng_seg = Eng : save_arb_seg = Arb
+        save_eng_seg = Active_Glossary_Eng(Glossary_counter) : save_arb_seg = Active_Glossary_Arb(Glossary_counter)
         Rcrd_Buffer = ""
         ' Skips blank lines and lines shorter than 3 characters. It stops at end of file, and
         ' a leftover short line is rejected below.

@@ -20,7 +20,9 @@ Partial Public Class Trjm_Form
     ''' </summary>
     Public Function Read_Next_TMX_TU() As String
 
-        Dim m_String1 As String = ""
+        ' Static, so that when an incomplete unit ends on the next unit's "<TU>" line, the next
+        ' call starts that unit from the line already read.
+        Static m_String1 As String = ""
         Dim m_String2_Label As String = ""
         Dim m_String3_Label As String = ""
         ' Rcrd_Buffer collects every raw line read for this unit, joined without line breaks,
@@ -287,6 +289,7 @@ Label1:
         Dim Last_segment_no As Integer = Last_Seg_No
         Dim indx As Integer
         Dim Osstr As String
+        Dim Cell_1_Text As String, Cell_2_Text As String
         say("Importing Alignedg Translation")
 
         MsgBox("You will now be prompted to open the file including the aligned translation.", , "The aligned translation file ..")
@@ -303,14 +306,16 @@ Label1:
         End If
 
         indx = 1
-        Do While indx < App.ActiveDocument.Tables(1).Rows.Count
-            If App.ActiveDocument.Tables(1).Rows(indx).Cells(1).Range.Text > "" And App.ActiveDocument.Tables(1).Rows(indx).Cells(2).Range.Text > "" Then
+        Do While indx <= App.ActiveDocument.Tables(1).Rows.Count
+            ' A cell's text ends with its end-of-cell mark, Chr(13) & Chr(7), which is no part of the TU.
+            Cell_1_Text = Replace(App.ActiveDocument.Tables(1).Rows(indx).Cells(1).Range.Text, vbCr & Chr(7), "")
+            Cell_2_Text = Replace(App.ActiveDocument.Tables(1).Rows(indx).Cells(2).Range.Text, vbCr & Chr(7), "")
+            If Cell_1_Text > "" And Cell_2_Text > "" Then
                 Last_Seg_No = Last_Seg_No + 1
                 ReDim Preserve Active_TM_Eng(Last_Seg_No)
                 ReDim Preserve Active_TM_Arb(Last_Seg_No)
-                ' A cell's text ends with its end-of-cell mark, Chr(13) & Chr(7), which is no part of the TU.
-                Active_TM_Eng(Last_Seg_No) = Replace(App.ActiveDocument.Tables(1).Rows(indx).Cells(1).Range.Text, vbCr & Chr(7), "")
-                Active_TM_Arb(Last_Seg_No) = Replace(App.ActiveDocument.Tables(1).Rows(indx).Cells(2).Range.Text, vbCr & Chr(7), "")
+                Active_TM_Eng(Last_Seg_No) = Cell_1_Text
+                Active_TM_Arb(Last_Seg_No) = Cell_2_Text
                 Osstr = App.ActiveDocument.Tables(1).Rows(indx).Cells(1).Range.Text & " || " & App.ActiveDocument.Tables(1).Rows(indx).Cells(2).Range.Text
             End If
             indx = indx + 1
@@ -325,6 +330,7 @@ Label1:
         ' the message reads " 15 TU's were successfully imported...".
         MsgBox(Str(Last_Seg_No - Last_segment_no) & " TU's were successfully imported into the current TM.")
 
+        Sort_Arrays()
         Go_To_Last_Seg()
         Last_Seg_Number.Text = Str(Last_Seg_No)
         TM_Has_Been_Changed = True

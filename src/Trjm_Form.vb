@@ -75,7 +75,7 @@ Partial Public Class Trjm_Form
     Public Active_TM_Arb() As String = New String(1) {}
     Public Optimized_TM_Eng() As String = New String(1) {}
     Public Optimized_TM_Arb() As String = New String(1) {}
-    Public Last_Seg_No As Long = 1
+    Public Last_Seg_No As Long = 0
 
     Public TM_Has_Been_Changed As Boolean = False
     Public TM_Has_Been_Optimized As Boolean = False

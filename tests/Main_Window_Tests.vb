@@ -88,6 +88,9 @@ Public Class Main_Window_Tests
                         Assert.Equal(New String() {Nothing, "Apple", "banana", "Cherry"}, main.Active_TM_Eng)
                         Assert.Equal(New String() {Nothing, "Pomme", "banane", "Cerise"}, main.Active_TM_Arb)
                         Assert.Equal("3", main.Last_Seg_Number.Text)
+                        ' The boxes show the TU whose number is shown.
+                        Assert.Equal("3", main.Seg_Number.Text)
+                        Assert.Equal("Cherry", main.Eng_Seg.Text)
 
                         main.First_Seg.PerformClick()
                         Assert.Equal("1", main.Seg_Number.Text)
@@ -122,8 +125,15 @@ Public Class Main_Window_Tests
                         main.Arb_Seg.Text = "Bonjour."
                         main.Add_New_TU_Btn.PerformClick()
                         Assert.Equal("2", main.Last_Seg_Number.Text)
+                        main.First_Seg.PerformClick()
                         main.ToolStripMenuItem1.PerformClick()
                         Assert.Equal(New String() {"Good morning." & vbTab & "Bonjour.", "Good night." & vbTab & "Bonne nuit."}, Lines_Of(main.Active_TM))
+                        ' Nothing was edited since the save, so Close TM asks nothing.
+                        Dim tm = main.Active_TM
+                        Using answers As New Dialog_Answers()
+                            main.CloseSourceTMToolStripMenuItem1.PerformClick()
+                        End Using
+                        Assert.Equal(2, Lines_Of(tm).Length)
                     End Sub)
     End Sub
 
@@ -321,13 +331,14 @@ Public Class Main_Window_Tests
     End Sub
 
     <Fact>
-    Public Sub Glossary_lists_its_last_entry()
+    Public Sub Glossary_lists_its_last_entry_and_drops_a_repeated_one()
         Run_Program(Sub()
                         Dim main = Start_Main_Window()
-                        Using answers As New Dialog_Answers(Work_File("glossary.txt", "alpha" & vbTab & "alpha", "omega" & vbTab & "oméga"))
+                        Using answers As New Dialog_Answers(Work_File("glossary.txt", "alpha" & vbTab & "alpha", "leaf" & vbTab & "feuille", "leaf" & vbTab & "feuille", "omega" & vbTab & "oméga"))
                             main.OpenGlossaryToolStripMenuItem.PerformClick()
                         End Using
                         Assert.Contains("oméga", My.Forms.Open_Glossary_Form.Glossary_Display_Box.Text)
+                        Assert.Equal(New String() {Nothing, "alpha", "leaf", "omega"}, main.Active_Glossary_Eng)
                     End Sub)
     End Sub
 
@@ -338,8 +349,8 @@ Public Class Main_Window_Tests
                         Open_TM(main, "Yes" & vbTab & "Oui", "Maybe" & vbTab & "Peut-être")
                         main.First_Seg.PerformClick()
                         Dim tmx = Work_File("import.tmx", "<body>", "<TU>", "<seg l=""en""> Good morning.", "<seg l=""fr""> Bonjour.",
-                                            "<TU>", "<seg l=""en""> Thank you.", "<seg l=""fr""> Merci.",
-                                            "<TU>", "<seg l=""en""> Left alone.", "</TRU>", "</body>")
+                                            "<TU>", "<seg l=""en""> Left alone.",
+                                            "<TU>", "<seg l=""en""> Thank you.", "<seg l=""fr""> Merci.", "</body>")
                         Using answers As New Dialog_Answers(MsgBoxResult.Ok, tmx, MsgBoxResult.Ok)
                             main.FromATMXFileToolStripMenuItem.PerformClick()
                             answers.Assert_Said("Unimported_Segments_1.txt")
@@ -349,13 +360,17 @@ Public Class Main_Window_Tests
                         Assert.Equal(New String() {Nothing, "Bonjour.", "Peut-être", "Merci.", "Oui"}, main.Active_TM_Arb)
                         Assert.Contains("Left alone.", File.ReadAllText(Work_Folder & "Unimported_Segments_1.txt"))
 
-                        ' With no incomplete unit, no file of them is kept.
-                        Dim complete = Work_File("complete.tmx", "<TU>", "<seg l=""en""> No.", "<seg l=""fr""> Non.", "</body>")
-                        Using answers As New Dialog_Answers(MsgBoxResult.Ok, complete)
+                    End Sub)
+        ' On a fresh start the units fill the TM from TU 1; with no incomplete unit, no file of them
+        ' is kept.
+        Run_Program(Sub()
+                        Dim main = Start_Main_Window()
+                        Using answers As New Dialog_Answers(Work_File("complete.tmx", "<TU>", "<seg l=""en""> No.", "<seg l=""fr""> Non.", "</body>"))
                             main.FromATMXFileToolStripMenuItem.PerformClick()
                         End Using
-                        Assert.Equal(5L, main.Last_Seg_No)
-                        Assert.False(File.Exists(Work_Folder & "Unimported_Segments_2.txt"))
+                        Assert.Equal(New String() {Nothing, "No."}, main.Active_TM_Eng)
+                        Assert.Equal("1", main.Last_Seg_Number.Text)
+                        Assert.Empty(Directory.GetFiles(Work_Folder, "*Unimported*"))
                     End Sub)
     End Sub
 
