@@ -158,13 +158,13 @@ L0:
 
     ''' <summary>
     ''' Reads the next pair from file number 1. Lines that are blank or shorter than three
-    ''' characters are skipped until end of file. A pair equal to the one read just before it is not
+    ''' characters are skipped until end of file. A pair equal to the one added just before it is not
     ''' added, but the TM is marked changed. Only neighbouring duplicates are caught, because the
     ''' comparison is with the previous pair.
     ''' </summary>
     Public Function Load_Next_Seg() As Boolean
-        Dim Tmp_Eng As String = Eng
-        Dim Tmp_Arb As String = Arb
+        Dim Tmp_Eng As String = Active_TM_Eng(Seg_counter)
+        Dim Tmp_Arb As String = Active_TM_Arb(Seg_counter)
         Rcrd_Buffer = ""
         Do While (Trim(Rcrd_Buffer) = "" Or Len(Rcrd_Buffer) < 3) And _
             Not EOF(1)

@@ -151,13 +151,16 @@ Public Class Main_Window_Tests
                         End Using
                         Assert.Equal(tm, main.Active_TM)
 
+                        main.First_Seg.PerformClick()
                         Using answers As New Dialog_Answers(MsgBoxResult.Yes)
                             main.CloseSourceTMToolStripMenuItem1.PerformClick()
                         End Using
                         Assert.Equal("", main.Active_TM)
                         Assert.Equal(2, Lines_Of(tm).Length)
 
+                        ' The pair last shown is no part of the TM opened next.
                         Open_TM(main, "One" & vbTab & "Un")
+                        Assert.Equal(1L, main.Last_Seg_No)
                         main.Eng_Seg.Text = "Two"
                         main.Arb_Seg.Text = "Deux"
                         main.Add_New_TU_Btn.PerformClick()
