@@ -135,6 +135,22 @@ Public Class Translation_Window_Tests
     End Sub
 
     <Fact>
+    Public Sub Text_running_into_a_translated_pair_is_read_without_it()
+        Run_Program(Sub()
+                        Dim main = Start_Main_Window()
+                        Open_TM(main, Memory)
+                        Translate_Document(main, Work_File("letter.txt", "Dear Sir {{Good morning.||Bonjour.}} Bye."), Sub(window)
+                                                                                                                       Assert.Equal("Dear Sir", window.Source_Box.Text.Trim)
+                                                                                                                       window.Target_Box.Text = "Cher Monsieur"
+                                                                                                                       Press(window, Keys.Enter)
+                                                                                                                       Assert.Equal("Good morning.", window.Source_Box.Text)
+                                                                                                                       Assert.True(window.Accept_and_Update_Btn.Visible)
+                                                                                                                   End Sub)
+                        Assert.Equal("{{Dear Sir||Cher Monsieur}} {{Good morning.||Bonjour.}} Bye." & vbCr, Document_Text())
+                    End Sub)
+    End Sub
+
+    <Fact>
     Public Sub Expand_and_Shrink_change_the_segment()
         Run_Program(Sub()
                         Dim main = Start_Main_Window()
