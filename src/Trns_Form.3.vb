@@ -257,8 +257,8 @@ Quit_Trns_Form_Activated:
                 End While
 
                 ' This skips the two "{{" characters already found and looks for a second opening
-                ' marker before the matched "}}". If one is there, text comes before the pair, so the end
-                ' is pulled back until the range holds no "{{", then one character more.
+                ' marker before the matched "}}". If one is there, text comes before the pair, so
+                ' the end is pulled back until the range holds no "{{", then one character more.
                 W2_Range.SetRange(W_Range.Start + 2, W_Range.End)
                 If InStr(W2_Range.Text, "{{") > 0 Then
                     While InStr(W_Range.Text, "{{")
