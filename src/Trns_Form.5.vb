@@ -336,7 +336,8 @@ Partial Public Class Trns_Form
             Me.Close()
         End If
         Freeze_Current_Sentences_on_Deactivation_and_Activation = Freeze_Current_Sentences_on_Deactivation_and_Activation_before_pressing_Clean_Up_Btn
-        Translate_Next_Sentence()
+        ' A confirmed Clean Up has closed the window, so no next sentence is read and highlighted.
+        If Me.Visible Then Translate_Next_Sentence()
 
     End Sub
 

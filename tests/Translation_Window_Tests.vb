@@ -226,6 +226,7 @@ Public Class Translation_Window_Tests
                                                          End Sub)
                         Assert.True(main.Visible)
                         Assert.Equal("Bonjour. The house is big." & vbCr, Document_Text())
+                        Assert.Equal(Word.WdColorIndex.wdNoHighlight, main.App.ActiveDocument.Range.HighlightColorIndex)
                         ' Closing the window, here by Clean Up, keeps its fonts for the settings file.
                         main.ToolStripMenuItem1.PerformClick()
                         Assert.Equal(""" 17""", File.ReadAllLines("HandyTranslator.ini")(4))
