@@ -187,9 +187,9 @@ Partial Public Class Trjm_Form
         ' least as long as Active_TM_Eng.
         While Not i = Active_TM_Eng.Length
             BestScore = 0
-            ' The scan of document sentences stops as soon as BestScore reaches Threshold (49), so
+            ' The scan of document sentences stops as soon as BestScore passes Threshold (49), so
             ' a close match ends the search early.
-            While Not j = Doc_Sentences.Length And BestScore < Threshold
+            While Not j = Doc_Sentences.Length And BestScore <= Threshold
                 Score = Fast_Sen_Compare(Active_TM_Eng(i), Doc_Sentences(j))
                 If Score > BestScore Then
                     BestScore = Score
@@ -215,9 +215,11 @@ Partial Public Class Trjm_Form
     End Sub
 
     Public Sub Edit_TM_Click()
-        ' InputBox returns an empty string on Cancel, so cancelling clears Eng or Arb.
-        Eng = InputBox("Is this source text OK? ", "Please Confirm", Eng)
-        Arb = InputBox("Is this target text OK? ", "Please Confirm", Arb)
+        ' InputBox returns an empty string on Cancel, which leaves Eng or Arb as it was.
+        Dim Answer As String = InputBox("Is this source text OK? ", "Please Confirm", Eng)
+        If Answer > "" Then Eng = Answer
+        Answer = InputBox("Is this target text OK? ", "Please Confirm", Arb)
+        If Answer > "" Then Arb = Answer
     End Sub
 
     Sub change_font(ByVal m_control As System.windows.Forms.Control, ByVal m_font_name As String, ByVal m_font_size As Integer)
@@ -365,7 +367,7 @@ Partial Public Class Trjm_Form
         If (Active_TM = "" And TM_Has_Been_Changed = True) Then
             ' With no file open, the user must pick or name one. On Cancel, OK discards the
             ' changes, while Esc calls Save_TM again, which shows the dialog again because
-            ' Active_TM is still empty.
+            ' Active_TM is still empty, and does the whole save.
             If open_dialog("Opening or creating a Translation Memory", False, Last_TM_Directory_Name, ".txt") = False Then
                 If TM_Has_Been_Changed = True Then
                     If MsgBox("There are changes to the TM that will be lost if you chose to exit without savig. Press 'OK' to exit without saving or 'Esc' to save the TM changes.", MsgBoxStyle.OkCancel, "TM has been changed!") = MsgBoxResult.Ok Then
@@ -374,6 +376,7 @@ Partial Public Class Trjm_Form
                         Exit Sub
                     Else
                         Save_TM()
+                        Exit Sub
                     End If
                 End If
             Else
@@ -389,7 +392,8 @@ Partial Public Class Trjm_Form
 
         say("Saving, please wait..")
 
-        ' This handler also covers the write loop, so a failed write reports as a failed open.
+        ' This handler also covers the write loop, so a failed write reports as a failed open and
+        ' closes the file.
         On Error GoTo CannotOpenFile
         ' Output mode truncates the file, so the memory is always rewritten in full from the
         ' arrays.
@@ -425,7 +429,7 @@ Partial Public Class Trjm_Form
         Eng = Shown_Eng : Arb = Shown_Arb
 
         On Error GoTo CannotSave
-        FileClose(1)
+        FileClose(FreeFileNumber)
         TM_Has_Been_Changed = False
         Un_say()
 
@@ -436,6 +440,7 @@ Partial Public Class Trjm_Form
 CannotOpenFile:
         MsgBox("Could not open disk file.  Please check if file is not used by another person or process.")
         MsgBox(FreeFileNumber & ": " & Active_TM)
+        FileClose(FreeFileNumber)
         Un_say()
         Exit Sub
 

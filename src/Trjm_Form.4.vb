@@ -276,7 +276,7 @@ L2:
         temp_eng = Eng
         temp_arb = Arb
 
-        While Seg_counter < Last_Seg_No + 1
+        While Seg_counter < Last_Seg_No
             temp_eng = Eng
             temp_arb = Arb
             Seg_counter = Seg_counter + 1
@@ -406,21 +406,22 @@ L2:
         Dim Last_Element As Integer
 
         If Search_Type = "Optimized" Then
-            ' Length is one more than the upper bound, so the new pair goes one past the old last
-            ' element.
-            Last_Element = Active_TM_Eng.Length
-            ReDim Preserve Active_TM_Eng(Last_Element + 1)
-            ReDim Preserve Active_TM_Arb(Last_Element + 1)
+            ' Seg_counter indexes the optimized arrays, so the changed pair is added as a new last TU
+            ' of the active TM and of the optimized TM, and shown from the optimized one.
+            Last_Seg_No = Last_Seg_No + 1
+            Last_Element = Last_Seg_No
+            ReDim Preserve Active_TM_Eng(Last_Element)
+            ReDim Preserve Active_TM_Arb(Last_Element)
             Active_TM_Eng(Last_Element) = Trim(Trns_Form.Source_Box.Text)
             Active_TM_Arb(Last_Element) = Trim(Trns_Form.Target_Box.Text)
-            Seg_counter = Last_Element
-            Load_and_Display_TU()
 
             Last_Element = Optimized_TM_Eng.Length
-            ReDim Preserve Optimized_TM_Eng(Last_Element + 1)
-            ReDim Preserve Optimized_TM_Arb(Last_Element + 1)
-            Optimized_TM_Eng(Last_Element) = Eng
-            Optimized_TM_Arb(Last_Element) = Arb
+            ReDim Preserve Optimized_TM_Eng(Last_Element)
+            ReDim Preserve Optimized_TM_Arb(Last_Element)
+            Optimized_TM_Eng(Last_Element) = Active_TM_Eng(Last_Seg_No)
+            Optimized_TM_Arb(Last_Element) = Active_TM_Arb(Last_Seg_No)
+            Seg_counter = Last_Element
+            Load_and_Display_TU()
 
         Else
             Active_TM_Eng(Seg_counter) = Trim(Trns_Form.Source_Box.Text)
@@ -464,6 +465,10 @@ L2:
         Last_Seg_Number.Text = Trim(Str(Last_Seg_No))
         TM_Has_Been_Changed = True
         Seg_counter = Last_Seg_No
+        ' Sorting may have moved the new pair, so it is looked up by its texts.
+        Do Until Active_TM_Eng(Seg_counter) = Trim(Eng_Seg.Text) And Active_TM_Arb(Seg_counter) = Trim(Arb_Seg.Text)
+            Seg_counter = Seg_counter - 1
+        Loop
         Load_and_Display_TU()
         Un_say()
     End Sub
@@ -516,6 +521,10 @@ L2:
         Last_Seg_Number.Text = Trim(Str(Last_Seg_No))
         TM_Has_Been_Changed = True
         Seg_counter = Last_Seg_No
+        ' Sorting may have moved the new pair, so it is looked up by its texts.
+        Do Until Active_TM_Eng(Seg_counter) = Trim(Trns_Form.Source_Box.Text) And Active_TM_Arb(Seg_counter) = Trim(Trns_Form.Target_Box.Text)
+            Seg_counter = Seg_counter - 1
+        Loop
         Load_and_Display_TU()
     End Sub
 

@@ -214,7 +214,7 @@ Partial Public Class Trjm_Form
         ReDim Preserve Results(Seg_counter + 1)
         ReDim Preserve Percentages(Seg_counter + 1)
         Do While Seg_counter > 0
-            Search_Result = Sen_Compare(Eng, Src_Sentence)
+            Search_Result = Sen_Compare(Active_TM_Eng(Seg_counter), Src_Sentence)
             Counter_1 = Counter_1 + 1
             Results(Counter_1) = Seg_counter
             Percentages(Counter_1) = Search_Result

@@ -547,12 +547,11 @@ Successful_Hit:
             If m_array(i) > " " Then
                 m_Temp(AdvancePostion) = m_array(i)
                 AdvancePostion += 1
-                ' The array grows one slot ahead of the last entry, so the result always ends with
-                ' a Nothing slot and has at least two elements. For example, 3 kept entries give 4
-                ' elements.
+                ' The array grows one slot ahead of the last entry; the spare slot is cut off below.
                 ReDim Preserve m_Temp(AdvancePostion)
             End If
         Next
+        ReDim Preserve m_Temp(AdvancePostion - 1)
 
         Return (m_Temp)
 

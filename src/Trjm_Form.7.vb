@@ -300,13 +300,14 @@ Bad_Seg:
 
         Loop
         On Error GoTo read_error
-        FileClose(1) : Glossary_Has_Been_Changed = False
+        FileClose(open_file) : Glossary_Has_Been_Changed = False
         Un_say()
         Exit Sub
 
 write_error:
         MsgBox("Could not open disk file.  Please check if file is not used by another person or process.")
         MsgBox(open_file & ": " & Active_Glossary)
+        FileClose(open_file)
         Un_say() : Exit Sub
 read_error:
         MsgBox("Could not save to the disk file.  Please check if file is not used by another person or process.")
@@ -412,7 +413,8 @@ read_error:
             If the_unimported_text = "Good" Then Num_Good_TUs = Num_Good_TUs + 1
             If the_unimported_text = "Incomplete TU" Then incomplete_TUs_encountered = True
             bytes_done = bytes_done + Len(Rcrd_Buffer)
-            File_Open_ProgBar.Value = bytes_done / lngth * 100
+            ' An empty file has no length to measure progress against.
+            If lngth > 0 Then File_Open_ProgBar.Value = bytes_done / lngth * 100
             File_Open_ProgBar.Increment(bytes_done + 1000000)
         Loop
 
@@ -425,7 +427,7 @@ read_error:
         Load_and_Display_TU()
 
         Un_say()
-        Open_and_Read_Source_TMX_TM = True
+        Open_and_Read_Source_TMX_TM = Num_Good_TUs > 0
         If incomplete_TUs_encountered Then
             FileClose(3) : MsgBox("The following file: " & vbCr & vbCr & save_file & vbCr & vbCr & "contains a copy of the incomplete segments encountered. If you wish, you may edit the file using any text editor to correct them and then import this file.")
         Else

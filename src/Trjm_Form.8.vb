@@ -191,7 +191,9 @@ Label1:
         SrcFile = OpenDialog.FileName
 
         If SrcFile = "" Then Exit Sub
-        TM_Name.Text = (Active_TM = SrcFile)
+        ' The name box shows the document read. Active_TM still names the TM file that Save TM
+        ' writes, so the document is never overwritten with the TM.
+        TM_Name.Text = SrcFile
 
         Open_MSWord(SrcFile)
 
@@ -296,12 +298,15 @@ Label1:
         Call open_dialog("Open the file containing the aligned translation", True, Last_Document_Path, "*.doc*")
         Trg_file = OpenDialog.FileName
         If Trg_file = "" Then Exit Sub
-        TM_Name.Text = (Active_TM = Trg_file)
+        ' The name box shows the document read. Active_TM still names the TM file that Save TM
+        ' writes, so the document is never overwritten with the TM.
+        TM_Name.Text = Trg_file
 
         Open_MSWord(Trg_file)
 
         If App.ActiveDocument.Tables.Count = 0 Then
             MsgBox("Document does not contain any tables ..")
+            App.ActiveDocument.Close()
             Exit Sub
         End If
 
@@ -323,6 +328,7 @@ Label1:
 
         If Last_segment_no = Last_Seg_No Then
             MsgBox("No TU's could be imported from this file.")
+            App.ActiveDocument.Close()
             Exit Sub
         End If
 

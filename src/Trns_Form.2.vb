@@ -56,6 +56,8 @@ Partial Public Class Trns_Form
         Unhide_all_Hidden_Text_in_New_Document()
 
         Remove_Tracking()
+        ' Revisions left in place mean that the user refused them and the window has closed.
+        If Trjm_Form.App.ActiveDocument.Revisions.Count >= 1 Then Exit Sub
 
         Trjm_Form.App.ActiveDocument.Range.TextRetrievalMode.IncludeHiddenText = True
 
@@ -310,9 +312,11 @@ Partial Public Class Trns_Form
             Me.Controls.Item(x).Top = Master_Positions_Top(x)
 
         Next
-        ' The working arrays are refreshed so that the next halving or doubling starts from the
-        ' master layout.
+        ' The working arrays and flags are reset so that the next halving or doubling starts from
+        ' the master layout.
         Update_Sizes_Arrays()
+        Form_Height_Increased = False
+        Form_Height_Reduced = False
 
     End Sub
 
@@ -369,9 +373,9 @@ Partial Public Class Trns_Form
 
             Else
 
-                ' Execution returns here after closing, so the flag is still restored and tracking
-                ' is still switched off.
+                ' The document is left as it is once the window has closed.
                 Close_Trns_Form_Normally()
+                Exit Sub
             End If
 
             Freeze_Current_Sentences_on_Deactivation_and_Activation = Saved_State

@@ -286,10 +286,10 @@ Quit_Trns_Form_Activated:
 
         'Remove the line termination char and.or carriage returns from current sentence
         If Len(W_Range.Text) > 0 Then
-            ' Substring(1, 1) throws when the range holds one character. A one-character sentence
-            ' therefore jumps to Move_To_Next_Sentence and is skipped rather than shown.
+            ' Leading carriage returns, line feeds and tabs are dropped. A range made of them alone
+            ' ends empty, and Substring then throws and jumps to Move_To_Next_Sentence.
             On Error GoTo Move_To_Next_Sentence
-            While W_Range.Text.Substring(1, 1) = Chr(13) Or W_Range.Text.Substring(1, 1) = Chr(10) Or W_Range.Text.Substring(1, 1) = Chr(9)
+            While W_Range.Text.Substring(0, 1) = Chr(13) Or W_Range.Text.Substring(0, 1) = Chr(10) Or W_Range.Text.Substring(0, 1) = Chr(9)
                 W_Range.MoveStart()
             End While
 
@@ -302,8 +302,11 @@ Quit_Trns_Form_Activated:
             W_Range.Select()
             Trjm_Form.App.Selection.Collapse(Word.WdCollapseDirection.wdCollapseEnd)
             ' Each empty or skipped sentence adds a nested call, so a long run of them deepens the
-            ' call stack.
-            Translate_Next_Sentence()
+            ' call stack. The nested call selects and highlights the next sentence, which the caller
+            ' then processes once.
+            Skip_empty_parts()
+            Select_Until_End_Of_Next_Sentence()
+            Exit Sub
         End If
 
         'Remove the Chr(7) characters that refer to non-textual items from the current Sentence
@@ -323,11 +326,12 @@ Quit_Trns_Form_Activated:
         W_Range.Select()
 
         ' Untranslatable text is not shown. It is un-read forward and the next sentence is
-        ' selected in its place.
+        ' selected in its place, as in the backward walk.
         If Is_Untranslatable(Trjm_Form.App.Selection.Text.Trim) Then
             Unread_Sentence("Forward")
             W_Range.Collapse(Word.WdCollapseDirection.wdCollapseEnd)
-            Translate_Next_Sentence()
+            Skip_empty_parts()
+            Select_Until_End_Of_Next_Sentence()
         End If
 
         'Highlight the next Sentence in yellow
@@ -337,7 +341,8 @@ Quit_Trns_Form_Activated:
 Move_To_Next_Sentence:
         W_Range.Select()
         Trjm_Form.App.Selection.Collapse(Word.WdCollapseDirection.wdCollapseEnd)
-        Translate_Next_Sentence()
+        Skip_empty_parts()
+        Select_Until_End_Of_Next_Sentence()
 
 
     End Sub
@@ -535,7 +540,7 @@ Move_To_Next_Sentence:
         On Error GoTo Move_To_Previous_Sentence
 
         'Remove the line termination char and.or carriage returns from current sentence
-        While W_Range.Text.Substring(1, 1) = Chr(13) Or W_Range.Text.Substring(1, 1) = Chr(10) Or W_Range.Text.Substring(1, 1) = Chr(9)
+        While W_Range.Text.Substring(0, 1) = Chr(13) Or W_Range.Text.Substring(0, 1) = Chr(10) Or W_Range.Text.Substring(0, 1) = Chr(9)
             W_Range.MoveStart()
         End While
 

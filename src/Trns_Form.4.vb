@@ -435,6 +435,7 @@ Error_Before_Top:
         'If the translaton form was opened by the end-button (non-translation mode) ..
         If Source_Box.Text = " " And Target_Box.Text = " " Then
             Close_Trns_Form_Normally()
+            Exit Sub
         End If
 
         If Source_Box.Text > " " And Target_Box.Text = " " Then

@@ -246,9 +246,11 @@ Partial Public Class Trns_Form
         Dim InitText As String
         With Trjm_Form.App.ActiveDocument.Range.Find
             .ClearFormatting()
+            .Text = ""
             .Font.Hidden = True
             With .Replacement
                 .ClearFormatting()
+                .Text = ""
                 .Font.Size = 1
                 .Font.Scaling = 1
                 .Font.Spacing = -1000
@@ -258,10 +260,12 @@ Partial Public Class Trns_Form
 
         With Trjm_Form.App.ActiveDocument.Range.Find
             .ClearFormatting()
+            .Text = ""
             .Font.Hidden = False
 
             With .Replacement
                 .ClearFormatting()
+                .Text = ""
                 .Font.Scaling = 100
                 .Font.Spacing = 0
             End With
@@ -297,10 +301,12 @@ Partial Public Class Trns_Form
     Private Sub Enlarge_Hidden_Text()
         With Trjm_Form.App.ActiveDocument.Range.Find
             .ClearFormatting()
+            .Text = ""
             .Font.Hidden = True
 
             With .Replacement
                 .ClearFormatting()
+                .Text = ""
                 .Font.Size = 12
                 .Font.Scaling = 100
                 .Font.Spacing = 1
@@ -353,8 +359,10 @@ Partial Public Class Trns_Form
         For Each myRange In Trjm_Form.App.ActiveDocument.StoryRanges
             With myRange.Find
                 .ClearFormatting()
+                .Text = ""
                 .Font.Hidden = True
                 With .Replacement
+                    .ClearFormatting()
                     .Text = ""
                 End With
                 .Execute(Forward:=True, Replace:=2)
@@ -362,15 +370,20 @@ Partial Public Class Trns_Form
 
             If myRange.ShapeRange.Count > 0 Then
                 For Each myShape In myRange.ShapeRange
-                    sr = myShape.TextFrame.TextRange
-                    With sr.Find
-                        .ClearFormatting()
-                        .Font.Hidden = True
-                        With .Replacement
+                    ' A shape without text, such as a picture, has no text range to read.
+                    If myShape.TextFrame.HasText Then
+                        sr = myShape.TextFrame.TextRange
+                        With sr.Find
+                            .ClearFormatting()
                             .Text = ""
+                            .Font.Hidden = True
+                            With .Replacement
+                                .ClearFormatting()
+                                .Text = ""
+                            End With
+                            .Execute(Forward:=True, Replace:=2)
                         End With
-                        .Execute(Forward:=True, Replace:=2)
-                    End With
+                    End If
                 Next
             End If
         Next

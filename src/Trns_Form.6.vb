@@ -236,11 +236,7 @@ Partial Public Class Trns_Form
             Say_Message("Cannot shrink a previously translated sentence.")
         End If
     End Sub
-    ''' <summary>
-    ''' Expand_Btn2's hover and leave events are also listed here, so on that button both this
-    ''' handler and Expand_Btn2's own handler update the shared label.
-    ''' </summary>
-    Private Sub Shrink_Btn_MouseHover(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Expand_Btn2.MouseHover, Shrink_Btn.MouseHover
+    Private Sub Shrink_Btn_MouseHover(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Shrink_Btn.MouseHover
         Btn_Description.Top = Table3.Top + 50
         Btn_Description.Left = Shrink_Btn.Left
         Btn_Description.Visible = True
@@ -248,7 +244,7 @@ Partial Public Class Trns_Form
         Btn_Description.Text = "Shrink Segment"
     End Sub
 
-    Private Sub Shrink_Btn_MouseLeave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Shrink_Btn.MouseLeave, Expand_Btn2.MouseLeave
+    Private Sub Shrink_Btn_MouseLeave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Shrink_Btn.MouseLeave
         Btn_Description.Text = ""
         Btn_Description.Visible = False
         Btn_Description.SendToBack()
@@ -662,11 +658,7 @@ Partial Public Class Trns_Form
 
     End Sub
 
-    ''' <summary>
-    ''' Closest_4's hover and leave events are also listed on these two handlers, so hovering
-    ''' Closest_4 runs both this text and its own match text on the shared label.
-    ''' </summary>
-    Private Sub Change_Search_Type_Btn_MouseHover(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Closest_4.MouseHover, Change_Search_Type_Btn.MouseHover
+    Private Sub Change_Search_Type_Btn_MouseHover(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Change_Search_Type_Btn.MouseHover
         Btn_Description.Top = Change_Search_Type_Btn.Top + 50
         Btn_Description.Top = Table3.Top + 50
         Btn_Description.Left = Change_Search_Type_Btn.Left
@@ -674,7 +666,7 @@ Partial Public Class Trns_Form
         Btn_Description.BringToFront()
         Btn_Description.Text = "Change the search type from linear to binary and vice versa"
     End Sub
-    Private Sub Change_Search_Type_Btn_MouseLeave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Change_Search_Type_Btn.MouseLeave, Closest_4.MouseLeave
+    Private Sub Change_Search_Type_Btn_MouseLeave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Change_Search_Type_Btn.MouseLeave
         Btn_Description.Text = ""
         Btn_Description.Visible = False
         Btn_Description.SendToBack()

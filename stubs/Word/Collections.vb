@@ -103,6 +103,12 @@ Namespace Microsoft.Office.Interop.Word
                 Return _textRange
             End Get
         End Property
+
+        Public ReadOnly Property HasText As Boolean
+            Get
+                Return _textRange IsNot Nothing AndAlso _textRange.Text <> ""
+            End Get
+        End Property
     End Class
 
     ''' <summary>Only declared by the program.</summary>

@@ -39,8 +39,8 @@ Namespace Microsoft.Office.Interop.Word
         ''' With an empty text it finds each run of characters having the formatting asked for.
         ''' Without Replace, the range (or Selection) becomes the first match (the last one when
         ''' Forward is False); with wdReplaceOne or wdReplaceAll, the match's text becomes the
-        ''' replacement text if one was set ("" deletes the match), and the Replacement's Font
-        ''' settings are applied. Returns whether anything was found.
+        ''' replacement text if one was set ("" deletes the match, unless the Replacement has Font
+        ''' settings), and the Replacement's Font settings are applied. Returns whether anything was found.
         ''' </summary>
         Public Function Execute(Optional FindText As Object = Nothing, Optional MatchCase As Object = Nothing,
                                 Optional MatchWholeWord As Object = Nothing, Optional MatchWildcards As Object = Nothing,
@@ -65,7 +65,7 @@ Namespace Microsoft.Office.Interop.Word
                 If mode = WdReplace.wdReplaceNone Then
                     If Not backward Then Exit While
                 Else
-                    If newText IsNot Nothing Then match.ReplaceText(newText, doc.CharAt(match.Start).Format)
+                    If newText IsNot Nothing AndAlso (newText <> "" OrElse _replacement.Font.Settings.Count = 0) Then match.ReplaceText(newText, doc.CharAt(match.Start).Format)
                     _replacement.Font.ApplyTo(match)
                     If mode = WdReplace.wdReplaceOne Then Exit While
                 End If
