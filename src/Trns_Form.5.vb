@@ -190,10 +190,9 @@ Partial Public Class Trns_Form
 
             .InsertBefore(Target_Box.Text.Trim())
             .Font.Color = Old_Font_Color
-            ' Notes are added at the Word Selection, not at this range. The range is selected only
-            ' on the next line.
-            Paste_Selection_Footnotes_and_Endnotes_from_Arrays()
+            ' Notes are added at the end of the Word Selection, which is the translation.
             .Select()
+            Paste_Selection_Footnotes_and_Endnotes_from_Arrays()
             .Font.Color = Old_Font_Color
 
             .Font.Hidden = False

@@ -125,6 +125,9 @@ Public Class Main_Window_Tests
                         main.Arb_Seg.Text = "Bonjour."
                         main.Add_New_TU_Btn.PerformClick()
                         Assert.Equal("2", main.Last_Seg_Number.Text)
+                        ' The new TU is shown where sorting put it.
+                        Assert.Equal("1", main.Seg_Number.Text)
+                        Assert.Equal("Bonjour.", main.Arb_Seg.Text)
                         main.First_Seg.PerformClick()
                         main.ToolStripMenuItem1.PerformClick()
                         Assert.Equal(New String() {"Good morning." & vbTab & "Bonjour.", "Good night." & vbTab & "Bonne nuit."}, Lines_Of(main.Active_TM))

@@ -80,6 +80,15 @@ Public Class Translation_Window_Tests
                                                              window.Accept_and_Update_Btn.PerformClick()
                                                              Assert.StartsWith("{{A new sentence here.||Une phrase nouvelle.}} Good morning.", Document_Text())
                                                              Assert.Contains("Une phrase nouvelle.", main.Active_TM_Arb)
+
+                                                             ' Accept with both boxes blank only closes the window.
+                                                             Dim Text_Before = Document_Text(), TUs_Before = main.Last_Seg_No
+                                                             window.Source_Box.Text = " "
+                                                             window.Target_Box.Text = " "
+                                                             window.Accept_Btn.PerformClick()
+                                                             Assert.False(window.Visible)
+                                                             Assert.Equal(Text_Before, Document_Text())
+                                                             Assert.Equal(TUs_Before, main.Last_Seg_No)
                                                          End Sub)
                         ' Leaving Word saves the document with its markers.
                         main.Close_Applications()
@@ -147,6 +156,25 @@ Public Class Translation_Window_Tests
                                                                                                                        Assert.True(window.Accept_and_Update_Btn.Visible)
                                                                                                                    End Sub)
                         Assert.Equal("{{Dear Sir||Cher Monsieur}} {{Good morning.||Bonjour.}} Bye." & vbCr, Document_Text())
+                    End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub A_sentence_and_its_notes_keep_their_first_character_and_place()
+        Run_Program(Sub()
+                        Dim main = Start_Main_Window()
+                        Open_TM(main, Memory)
+                        Translate_Document(main, Work_File("letter.txt", "Good morning. The house is big. A" & vbTab & "list item."), Sub(window)
+                                                                                                                                           Dim document = main.App.ActiveDocument
+                                                                                                                                           document.Footnotes.Add(document.Range(30, 30), , "A note.")
+                                                                                                                                           Press(window, Keys.Enter)
+                                                                                                                                           Press(window, Keys.Enter)
+                                                                                                                                           ' A letter before a tab is a sentence of its own.
+                                                                                                                                           Assert.Equal("A", window.Source_Box.Text.Trim)
+                                                                                                                                           ' The note follows the translation, inside its pair.
+                                                                                                                                           Dim Translation_End = Document_Text().IndexOf("La maison est grande.") + "La maison est grande.".Length
+                                                                                                                                           Assert.Equal(1, document.Range(Translation_End, Translation_End + 1).Footnotes.Count)
+                                                                                                                                       End Sub)
                     End Sub)
     End Sub
 
@@ -262,6 +290,7 @@ Public Class Translation_Window_Tests
                         Using answers As New Dialog_Answers(MsgBoxResult.Ok, source, MsgBoxResult.Ok, translation, MsgBoxResult.Ok, aligned)
                             main.AlignPreviousTranslationsToolStripMenuItem.PerformClick()
                         End Using
+                        Assert.Equal(source, main.TM_Name.Text)
                         main.Close_Applications()
                         Assert.Equal(New String() {"Good morning." & Chr(7) & "Bonjour." & Chr(7), "The house is big." & Chr(7) & "La maison est grande." & Chr(7),
                                                    "Thank you." & Chr(7) & "Merci." & Chr(7), Chr(7) & Chr(7)}, File.ReadAllLines(aligned))
@@ -270,6 +299,7 @@ Public Class Translation_Window_Tests
                             main.FromAnAlignedDocumentToolStripMenuItem.PerformClick()
                             answers.Assert_Said(" 3 TU's were successfully imported into the current TM.")
                         End Using
+                        Assert.Equal(aligned, main.TM_Name.Text)
                         ' A table's last row is read too; the TM is sorted after the import.
                         Using answers As New Dialog_Answers(MsgBoxResult.Ok, Work_File("row.doc", "See you tomorrow." & Chr(7) & "A demain." & Chr(7)), MsgBoxResult.Ok)
                             main.FromAnAlignedDocumentToolStripMenuItem.PerformClick()
@@ -309,6 +339,22 @@ Public Class Translation_Window_Tests
                                                                                                    Hover(button, Leave:=True)
                                                                                                    Assert.False(window.Btn_Description.Visible, button.Name)
                                                                                                Next
+                                                                                               ' The expand button and the fourth match show their own text only.
+                                                                                               Hover(window.Expand_Btn2)
+                                                                                               Assert.Equal("Expand Segment", window.Btn_Description.Text)
+                                                                                               Hover(window.Closest_4)
+                                                                                               Assert.DoesNotContain("search type", window.Btn_Description.Text)
+
+                                                                                               ' Halved, restored by a drag back, then halved again.
+                                                                                               Dim Full_Height = window.Height, Heights As New List(Of Integer)
+                                                                                               For Each Height In New Integer() {Full_Height \ 2, Full_Height, Full_Height \ 2}
+                                                                                                   GetType(Form).GetMethod("OnResizeBegin", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(window, New Object() {EventArgs.Empty})
+                                                                                                   window.Height = Height
+                                                                                                   GetType(Form).GetMethod("OnResizeEnd", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(window, New Object() {EventArgs.Empty})
+                                                                                                   Heights.Add(window.Height)
+                                                                                               Next
+                                                                                               Assert.Equal({Heights(0), Full_Height, Heights(0)}, Heights)
+                                                                                               Assert.True(Heights(0) < Full_Height)
                                                                                            End Sub)
                     End Sub)
     End Sub
