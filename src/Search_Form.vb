@@ -123,9 +123,10 @@ Public Class Search_Form
         'showing that there are more results in the glossary
         If Glossary_Counter < Trjm_Form.Active_Glossary_Eng.Length Then
             More_Glossary_Results_Btn.Visible = True
-            Glossary_Search_Counter.Text = Glossary_Search_Counter.Text & vbCr & "  - - - - - - - -  " & vbCr & " More, Click the '>>' button." & _
+            Glossary_Search_Counter.Text = "  - - - - - - - -  " & vbCr & " More, Click the '>>' button." & _
               vbCr & "  - - - - - - - -  "
         Else
+            Glossary_Search_Counter.Text = ""
             If Glossary_Results_Box.Text = "" Then
                 Glossary_Results_Box.Text = "No matches found .."
             End If

@@ -406,10 +406,13 @@ Partial Public Class Trns_Form
         Trjm_Form.App.ActiveDocument.Range.Select()
         With Trjm_Form.App.Selection.Find
             .ClearFormatting()
+            .Text = ""
 
             ' This finds all hidden-formatted text and replaces its formatting with visible text.
             ' Replace value 2 is wdReplaceAll.
             .Font.Hidden = True
+            .Replacement.ClearFormatting()
+            .Replacement.Text = ""
             .Replacement.Font.Hidden = False
             .Execute(Forward:=True, Replace:=2)
         End With

@@ -16,6 +16,9 @@ Namespace Microsoft.Office.Interop.Word
         Private ReadOnly _dialogs As New Dialogs
         Private _winword As Process
 
+        ''' <summary>What every Find of this session looks for and replaces with, kept until changed.</summary>
+        Friend ReadOnly Find_Settings As New Find_Settings
+
         Public Sub New()
             _documents = New Documents(Me)
             _winword = StartWinword()

@@ -66,6 +66,12 @@ Namespace Microsoft.Office.Interop.Word
             _selection = New Selection(Me)
         End Sub
 
+        Friend ReadOnly Property App As Application
+            Get
+                Return _app
+            End Get
+        End Property
+
         Public Property TrackRevisions As Boolean
 
         Public ReadOnly Property ActiveWindow As Window

@@ -1,19 +1,37 @@
 ' Stand-in for Microsoft Word's object model (Microsoft.Office.Interop.Word), used because Word
 ' can't run here. Find looks, within its Range or Selection, for text and/or formatting, and can
-' replace what it finds. Text matches never take in end-of-cell or end-of-row marks.
+' replace what it finds. Text matches never take in end-of-cell or end-of-row marks. As in Word's
+' Find and Replace dialog, the text and formatting set last hold for every Find of the session.
 
 Namespace Microsoft.Office.Interop.Word
 
+    Friend Class Find_Settings
+        Public Text As String = ""
+        Public ReadOnly Font As New Font
+        Public ReadOnly Replacement As New Replacement
+    End Class
+
     Public Class Find
         Private ReadOnly _range As Range
-        Private ReadOnly _font As New Font
-        Private ReadOnly _replacement As New Replacement
+        Private ReadOnly _settings As Find_Settings
+        Private ReadOnly _font As Font
+        Private ReadOnly _replacement As Replacement
 
         Friend Sub New(range As Range)
             _range = range
+            _settings = If(range.Doc.App Is Nothing, New Find_Settings, range.Doc.App.Find_Settings)
+            _font = _settings.Font
+            _replacement = _settings.Replacement
         End Sub
 
-        Public Property Text As String = ""
+        Public Property Text As String
+            Get
+                Return _settings.Text
+            End Get
+            Set(value As String)
+                _settings.Text = value
+            End Set
+        End Property
 
         ''' <summary>The formatting to look for; only what was set counts.</summary>
         Public ReadOnly Property Font As Font
