@@ -164,12 +164,17 @@ Public Class Translation_Window_Tests
         Run_Program(Sub()
                         Dim main = Start_Main_Window()
                         Open_TM(main, Memory)
-                        Translate_Document(main, Work_File("letter.txt", "Good morning. The house is big. A" & vbTab & "list item."), Sub(window)
+                        Translate_Document(main, Work_File("letter.txt", "Good morning. The house is big. 42. A" & vbTab & "list item."), Sub(window)
                                                                                                                                            Dim document = main.App.ActiveDocument
                                                                                                                                            document.Footnotes.Add(document.Range(30, 30), , "A note.")
                                                                                                                                            Press(window, Keys.Enter)
                                                                                                                                            Press(window, Keys.Enter)
-                                                                                                                                           ' A letter before a tab is a sentence of its own.
+                                                                                                                                           ' A sentence without letters is passed over, and a letter before a tab is a sentence of its
+                                                                                                                                           ' own, also when read backwards.
+                                                                                                                                           Assert.Equal("A", window.Source_Box.Text.Trim)
+                                                                                                                                           Press(window, Keys.PageDown)
+                                                                                                                                           Assert.Equal("list item.", window.Source_Box.Text.Trim)
+                                                                                                                                           Press(window, Keys.PageUp)
                                                                                                                                            Assert.Equal("A", window.Source_Box.Text.Trim)
                                                                                                                                            ' The note follows the translation, inside its pair.
                                                                                                                                            Dim Translation_End = Document_Text().IndexOf("La maison est grande.") + "La maison est grande.".Length
