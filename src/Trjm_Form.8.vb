@@ -191,9 +191,9 @@ Label1:
         SrcFile = OpenDialog.FileName
 
         If SrcFile = "" Then Exit Sub
-        ' The name box shows the document read. Active_TM still names the TM file that Save TM
-        ' writes, so the document is never overwritten with the TM.
-        TM_Name.Text = SrcFile
+        ' The name box keeps showing the TM. Active_TM still names the TM file that Save TM writes,
+        ' not the document read, which Save TM would overwrite.
+        TM_Name.Text = Active_TM
 
         Open_MSWord(SrcFile)
 
@@ -298,9 +298,9 @@ Label1:
         Call open_dialog("Open the file containing the aligned translation", True, Last_Document_Path, "*.doc*")
         Trg_file = OpenDialog.FileName
         If Trg_file = "" Then Exit Sub
-        ' The name box shows the document read. Active_TM still names the TM file that Save TM
-        ' writes, so the document is never overwritten with the TM.
-        TM_Name.Text = Trg_file
+        ' The name box keeps showing the TM. Active_TM still names the TM file that Save TM writes,
+        ' not the document read, which Save TM would overwrite.
+        TM_Name.Text = Active_TM
 
         Open_MSWord(Trg_file)
 

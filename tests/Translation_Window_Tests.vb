@@ -295,7 +295,7 @@ Public Class Translation_Window_Tests
                         Using answers As New Dialog_Answers(MsgBoxResult.Ok, source, MsgBoxResult.Ok, translation, MsgBoxResult.Ok, aligned)
                             main.AlignPreviousTranslationsToolStripMenuItem.PerformClick()
                         End Using
-                        Assert.Equal(source, main.TM_Name.Text)
+                        Assert.Equal(main.Active_TM, main.TM_Name.Text)
                         main.Close_Applications()
                         Assert.Equal(New String() {"Good morning." & Chr(7) & "Bonjour." & Chr(7), "The house is big." & Chr(7) & "La maison est grande." & Chr(7),
                                                    "Thank you." & Chr(7) & "Merci." & Chr(7), Chr(7) & Chr(7)}, File.ReadAllLines(aligned))
@@ -304,7 +304,7 @@ Public Class Translation_Window_Tests
                             main.FromAnAlignedDocumentToolStripMenuItem.PerformClick()
                             answers.Assert_Said(" 3 TU's were successfully imported into the current TM.")
                         End Using
-                        Assert.Equal(aligned, main.TM_Name.Text)
+                        Assert.Equal(main.Active_TM, main.TM_Name.Text)
                         ' A table's last row is read too; the TM is sorted after the import.
                         Using answers As New Dialog_Answers(MsgBoxResult.Ok, Work_File("row.doc", "See you tomorrow." & Chr(7) & "A demain." & Chr(7)), MsgBoxResult.Ok)
                             main.FromAnAlignedDocumentToolStripMenuItem.PerformClick()
