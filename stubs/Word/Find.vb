@@ -58,7 +58,8 @@ Namespace Microsoft.Office.Interop.Word
         ''' Without Replace, the range (or Selection) becomes the first match (the last one when
         ''' Forward is False); with wdReplaceOne or wdReplaceAll, the match's text becomes the
         ''' replacement text if one was set ("" deletes the match, unless the Replacement has Font
-        ''' settings), and the Replacement's Font settings are applied. Returns whether anything was found.
+        ''' settings), and the Replacement's Font settings are applied. Returns whether anything was
+        ''' found.
         ''' </summary>
         Public Function Execute(Optional FindText As Object = Nothing, Optional MatchCase As Object = Nothing,
                                 Optional MatchWholeWord As Object = Nothing, Optional MatchWildcards As Object = Nothing,
