@@ -283,9 +283,9 @@ Partial Public Class Trjm_Form
             .ClearFormatting()
             .Replacement.Text = ". "
             .Replacement.ClearFormatting()
-            ' The 7th argument is Forward=True and the 11th, 2, is wdReplaceAll, so every match in
+            ' The 7th argument is Forward=True and the 11th is wdReplaceAll, so every match in
             ' the document is replaced with ". ".
-            .Execute(, , , , , , True, , , , 2)
+            .Execute(, , , , , , True, , , , Word.WdReplace.wdReplaceAll)
         End With
     End Sub
 
@@ -410,18 +410,18 @@ Partial Public Class Trjm_Form
             If Eng > " " And Arb > " " Then
                 ' Carriage returns, line feeds and tabs become spaces, so each pair stays on one
                 ' line with a single tab between source and target.
-                Eng = Replace(Eng, Chr(13), " ")
-                Eng = Replace(Eng, Chr(10), " ")
-                Eng = Replace(Eng, Chr(9), " ")
+                Eng = Replace(Eng, vbCr, " ")
+                Eng = Replace(Eng, vbLf, " ")
+                Eng = Replace(Eng, vbTab, " ")
                 ' Runs of two or three spaces collapse to one.
                 Eng = Replace(Eng, "   ", " ")
                 Eng = Replace(Eng, "  ", " ")
-                Arb = Replace(Arb, Chr(13), " ")
-                Arb = Replace(Arb, Chr(10), " ")
-                Arb = Replace(Arb, Chr(9), " ")
+                Arb = Replace(Arb, vbCr, " ")
+                Arb = Replace(Arb, vbLf, " ")
+                Arb = Replace(Arb, vbTab, " ")
                 Arb = Replace(Arb, "   ", " ")
                 Arb = Replace(Arb, "  ", " ")
-                text1 = Eng & Chr(9) & Arb
+                text1 = Eng & vbTab & Arb
 
                 PrintLine(FreeFileNumber, text1)
             End If
@@ -482,17 +482,17 @@ CannotSave:
             Eng = LTrim(Trim(Active_TM_Eng(line)))
             Arb = LTrim(Trim(Active_TM_Arb(line)))
             If Eng > " " And Arb > " " Then
-                Eng = Replace(Eng, Chr(13), " ")
-                Eng = Replace(Eng, Chr(10), " ")
-                Eng = Replace(Eng, Chr(9), " ")
+                Eng = Replace(Eng, vbCr, " ")
+                Eng = Replace(Eng, vbLf, " ")
+                Eng = Replace(Eng, vbTab, " ")
                 Eng = Replace(Eng, "   ", " ")
                 Eng = Replace(Eng, "  ", " ")
-                Arb = Replace(Arb, Chr(13), " ")
-                Arb = Replace(Arb, Chr(10), " ")
-                Arb = Replace(Arb, Chr(9), " ")
+                Arb = Replace(Arb, vbCr, " ")
+                Arb = Replace(Arb, vbLf, " ")
+                Arb = Replace(Arb, vbTab, " ")
                 Arb = Replace(Arb, "   ", " ")
                 Arb = Replace(Arb, "  ", " ")
-                text1 = Eng & Chr(9) & Arb
+                text1 = Eng & vbTab & Arb
 
                 PrintLine(FreeFileNumber, text1)
             End If

@@ -358,10 +358,10 @@ Partial Public Class Trns_Form
         Dim Answer As Microsoft.VisualBasic.MsgBoxResult
 
         If Trjm_Form.App.ActiveDocument.Revisions.Count >= 1 Then
-            ' The Chr(10) + Chr(13) pairs give blank lines between the paragraphs in the message
+            ' The vbLf + vbCr pairs give blank lines between the paragraphs in the message
             ' box.
-            Dim message As String = "This document contains revisions. Revisions conflict with this Program." + Chr(10) + Chr(13) + Chr(10) + Chr(13) + _
-"If you wish to proceed, you must accept all the revisions first." + Chr(10) + Chr(13) + Chr(10) + Chr(13) + _
+            Dim message As String = "This document contains revisions. Revisions conflict with this Program." + vbLf + vbCr + vbLf + vbCr + _
+"If you wish to proceed, you must accept all the revisions first." + vbLf + vbCr + vbLf + vbCr + _
 "Would you like to accept all revisions in the document? Y='OK', No='Cancel'"
 
             ' The freeze flag is kept off while the dialog is open, then restored below.
@@ -409,12 +409,11 @@ Partial Public Class Trns_Form
             .Text = ""
 
             ' This finds all hidden-formatted text and replaces its formatting with visible text.
-            ' Replace value 2 is wdReplaceAll.
             .Font.Hidden = True
             .Replacement.ClearFormatting()
             .Replacement.Text = ""
             .Replacement.Font.Hidden = False
-            .Execute(Forward:=True, Replace:=2)
+            .Execute(Forward:=True, Replace:=Word.WdReplace.wdReplaceAll)
         End With
 
 

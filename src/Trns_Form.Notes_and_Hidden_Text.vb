@@ -238,8 +238,8 @@ Partial Public Class Trns_Form
     End Sub
 
     ''' <summary>
-    ''' Replace:=2 is wdReplaceAll. Hidden text is squeezed to size 1 and 1% width. Visible text is
-    ''' then set back to normal width and spacing.
+    ''' Hidden text is squeezed to size 1 and 1% width. Visible text is then set back to normal
+    ''' width and spacing.
     ''' </summary>
     Private Sub Minimize_Hidden_Text()
         Dim InitText As String
@@ -254,7 +254,7 @@ Partial Public Class Trns_Form
                 .Font.Scaling = 1
                 .Font.Spacing = -1000
             End With
-            .Execute(Forward:=True, Replace:=2)
+            .Execute(Forward:=True, Replace:=Word.WdReplace.wdReplaceAll)
         End With
 
         With Trjm_Form.App.ActiveDocument.Range.Find
@@ -268,7 +268,7 @@ Partial Public Class Trns_Form
                 .Font.Scaling = 100
                 .Font.Spacing = 0
             End With
-            .Execute(Forward:=True, Replace:=2)
+            .Execute(Forward:=True, Replace:=Word.WdReplace.wdReplaceAll)
         End With
         InitText = vbCr & " "
         With Trjm_Form.App.ActiveDocument.Range.Find
@@ -310,7 +310,7 @@ Partial Public Class Trns_Form
                 .Font.Scaling = 100
                 .Font.Spacing = 1
             End With
-            .Execute(Forward:=True, Replace:=2)
+            .Execute(Forward:=True, Replace:=Word.WdReplace.wdReplaceAll)
         End With
     End Sub
 
@@ -364,7 +364,7 @@ Partial Public Class Trns_Form
                     .ClearFormatting()
                     .Text = ""
                 End With
-                .Execute(Forward:=True, Replace:=2)
+                .Execute(Forward:=True, Replace:=Word.WdReplace.wdReplaceAll)
             End With
 
             If myRange.ShapeRange.Count > 0 Then
@@ -380,7 +380,7 @@ Partial Public Class Trns_Form
                                 .ClearFormatting()
                                 .Text = ""
                             End With
-                            .Execute(Forward:=True, Replace:=2)
+                            .Execute(Forward:=True, Replace:=Word.WdReplace.wdReplaceAll)
                         End With
                     End If
                 Next
@@ -409,7 +409,7 @@ Partial Public Class Trns_Form
 
         lastchar = myRange.Text.Substring(myRange.Text.Length - 1, 1)
 
-        Do While lastchar = " " Or lastchar = "" Or InStr(lastchar, Chr(7)) <> 0 Or InStr(lastchar, Chr(9)) <> 0 Or InStr(lastchar, Chr(10)) <> 0 Or InStr(lastchar, Chr(13)) <> 0
+        Do While lastchar = " " Or lastchar = "" Or InStr(lastchar, Chr(7)) <> 0 Or InStr(lastchar, vbTab) <> 0 Or InStr(lastchar, vbLf) <> 0 Or InStr(lastchar, vbCr) <> 0
             myRange.MoveEnd()
             ' Move returns less than 1 at the end of the document. The Selection then goes back to
             ' the start of the previous sentence and the boxes are cleared.
@@ -444,7 +444,7 @@ Partial Public Class Trns_Form
 
         firstchar = myRange.Text.Substring(0, 1)
 
-        Do While firstchar = " " Or InStr(firstchar, Chr(7)) <> 0 Or InStr(firstchar, Chr(9)) <> 0 Or InStr(firstchar, Chr(10)) <> 0 Or InStr(firstchar, Chr(13)) <> 0
+        Do While firstchar = " " Or InStr(firstchar, Chr(7)) <> 0 Or InStr(firstchar, vbTab) <> 0 Or InStr(firstchar, vbLf) <> 0 Or InStr(firstchar, vbCr) <> 0
             Trjm_Form.App.Selection.Move(Count:=-1)
             If myRange.MoveStart(Count:=-1) = 0 Then Exit Sub
             firstchar = myRange.Text.Substring(0, 1)
@@ -472,7 +472,7 @@ Partial Public Class Trns_Form
 
         lastchar = myRange.Text.Substring(myRange.Text.Length - 1, 1)
 
-        Do While lastchar = " " Or lastchar = "" Or lastchar = Chr(7) Or lastchar = Chr(9) Or lastchar = Chr(10) Or lastchar = Chr(13)
+        Do While lastchar = " " Or lastchar = "" Or lastchar = Chr(7) Or lastchar = vbTab Or lastchar = vbLf Or lastchar = vbCr
             myRange.MoveEnd()
             If Trjm_Form.App.Selection.Move() < 1 Then
                 Say_Message("Document Completed")

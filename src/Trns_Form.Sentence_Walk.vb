@@ -242,15 +242,15 @@ Quit_Trns_Form_Activated:
         Dim Tested_substring As String = S & Char_to_Add_After_S
 
         'Stop when you encounter the end of sentence chars, ie: a period in Latin test or two carriage returns in Hebrews.
-        While InStr(Trjm_Form.Segmentation_String, Tested_substring) = 0 And Char_to_Add_After_S <> Chr(9) And Char_to_Add_After_S <> Chr(10) And Char_to_Add_After_S <> Chr(11) And Char_to_Add_After_S <> Chr(12) And Char_to_Add_After_S <> Chr(13) And Tested_substring <> "}}"
+        While InStr(Trjm_Form.Segmentation_String, Tested_substring) = 0 And Char_to_Add_After_S <> vbTab And Char_to_Add_After_S <> vbLf And Char_to_Add_After_S <> vbVerticalTab And Char_to_Add_After_S <> vbFormFeed And Char_to_Add_After_S <> vbCr And Tested_substring <> "}}"
             'Check for beginning of Bookmark chars "{{"
             'if the bookmark occurs in the middle of the current sentence, omit it from the translated sentence, and then move the insertion pointer .End past it
             If InStr(W_Range.Text, "{{") Then
                 ' MoveEndUntil stops at the first character from the set, so the end lands at the
-                ' first "}". MoveEnd(2) then takes in both closing braces.
+                ' first "}". MoveEnd(wdWord) then takes in both closing braces.
                 W_Range.MoveEndUntil("}}")
 
-                W_Range.MoveEnd(2)
+                W_Range.MoveEnd(Word.WdUnits.wdWord)
                 'Remove these characters from the Range W_Range
                 While InStr(W_Range.Text, Chr(7)) > 0
                     W_Range.MoveEnd(Count:=-1)
@@ -289,11 +289,11 @@ Quit_Trns_Form_Activated:
             ' Leading carriage returns, line feeds and tabs are dropped. A range made of them alone
             ' ends empty, and Substring then throws and jumps to Move_To_Next_Sentence.
             On Error GoTo Move_To_Next_Sentence
-            While W_Range.Text.Substring(0, 1) = Chr(13) Or W_Range.Text.Substring(0, 1) = Chr(10) Or W_Range.Text.Substring(0, 1) = Chr(9)
+            While W_Range.Text.Substring(0, 1) = vbCr Or W_Range.Text.Substring(0, 1) = vbLf Or W_Range.Text.Substring(0, 1) = vbTab
                 W_Range.MoveStart()
             End While
 
-            If W_Range.Text.Substring(W_Range.Text.Length - 1, 1) = Chr(13) Or W_Range.Text.Substring(W_Range.Text.Length - 1, 1) = Chr(10) Or W_Range.Text.Substring(W_Range.Text.Length - 1, 1) = Chr(9) Then
+            If W_Range.Text.Substring(W_Range.Text.Length - 1, 1) = vbCr Or W_Range.Text.Substring(W_Range.Text.Length - 1, 1) = vbLf Or W_Range.Text.Substring(W_Range.Text.Length - 1, 1) = vbTab Then
                 W_Range.MoveEnd(Count:=-1)
             End If
 
@@ -368,13 +368,13 @@ Move_To_Next_Sentence:
         Dim Tested_substring As String = S & Char_to_Add_After_S
 
         'Stop when you encounter the end of sentence chars, ie: a period in Latin test or two carriage returns in Hebrews.
-        While Not Tested_substring = ". " And Not Tested_substring = ": " And Char_to_Add_After_S <> Chr(9) And Char_to_Add_After_S <> Chr(10) And Char_to_Add_After_S <> Chr(11) And Char_to_Add_After_S <> Chr(12) And Char_to_Add_After_S <> Chr(13) And Not Tested_substring = "}}"
+        While Not Tested_substring = ". " And Not Tested_substring = ": " And Char_to_Add_After_S <> vbTab And Char_to_Add_After_S <> vbLf And Char_to_Add_After_S <> vbVerticalTab And Char_to_Add_After_S <> vbFormFeed And Char_to_Add_After_S <> vbCr And Not Tested_substring = "}}"
             'Check for beginning of Bookmark chars "{{"
             'if the bookmark occurs in the middle of the current sentence, omit it from the translated sentence, and then move the insertion pointer .End past it
             If InStr(W_Range.Text, "{{") Then
                 W_Range.MoveEndUntil("}}")
 
-                W_Range.MoveEnd(2)
+                W_Range.MoveEnd(Word.WdUnits.wdWord)
                 'Remove these characters from the Range W_Range
                 While InStr(W_Range.Text, Chr(7)) > 0
                     W_Range.MoveEnd(Count:=-1)
@@ -408,11 +408,11 @@ Move_To_Next_Sentence:
         'Remove the line termination char and.or carriage returns from current sentence
         If Len(W_Range.Text) > 0 Then
             On Error GoTo Move_To_Next_Sentence
-            While W_Range.Text.Substring(1, 1) = Chr(13) Or W_Range.Text.Substring(1, 1) = Chr(10) Or W_Range.Text.Substring(1, 1) = Chr(9)
+            While W_Range.Text.Substring(1, 1) = vbCr Or W_Range.Text.Substring(1, 1) = vbLf Or W_Range.Text.Substring(1, 1) = vbTab
                 W_Range.MoveStart()
             End While
 
-            If W_Range.Text.Substring(W_Range.Text.Length - 1, 1) = Chr(13) Or W_Range.Text.Substring(W_Range.Text.Length - 1, 1) = Chr(10) Or W_Range.Text.Substring(W_Range.Text.Length - 1, 1) = Chr(9) Then
+            If W_Range.Text.Substring(W_Range.Text.Length - 1, 1) = vbCr Or W_Range.Text.Substring(W_Range.Text.Length - 1, 1) = vbLf Or W_Range.Text.Substring(W_Range.Text.Length - 1, 1) = vbTab Then
                 W_Range.MoveEnd(Count:=-1)
             End If
 
@@ -479,7 +479,7 @@ Move_To_Next_Sentence:
         Dim Tested_substring As String = Char_to_Add_after_S & S
 
         'Stop when you encounter the end of sentence chars, ie: a period in Latin test or two carriage returns in Hebrews.
-        While InStr(Trjm_Form.Segmentation_String, Tested_substring) = 0 And Char_to_Add_after_S <> Chr(7) And Char_to_Add_after_S <> Chr(9) And Char_to_Add_after_S <> Chr(10) And Char_to_Add_after_S <> Chr(11) And Char_to_Add_after_S <> Chr(12) And Char_to_Add_after_S <> Chr(13) And Not Tested_substring = "{{"
+        While InStr(Trjm_Form.Segmentation_String, Tested_substring) = 0 And Char_to_Add_after_S <> Chr(7) And Char_to_Add_after_S <> vbTab And Char_to_Add_after_S <> vbLf And Char_to_Add_after_S <> vbVerticalTab And Char_to_Add_after_S <> vbFormFeed And Char_to_Add_after_S <> vbCr And Not Tested_substring = "{{"
 
             'Check for ending of Bookmark chars "}}" i.e. of a non-text item 
             'if the non-text item occurs in the middle of the current sentence, omit it from the translated sentence, and then move the insertion pointer .End past it
@@ -530,21 +530,21 @@ Move_To_Next_Sentence:
 
         'Remove the beginning of sentence chars ". " and ": " from the last entered S in the loop above, as well the beginning of Carriage or other White Space Code
         If Tested_substring = ". " Or Tested_substring = ": " Then
-            W_Range.MoveStart(2)
+            W_Range.MoveStart(Word.WdUnits.wdWord)
         End If
         ' A single control character that ended the scan is dropped from the start.
-        If Char_to_Add_after_S = Chr(9) Or Char_to_Add_after_S = Chr(10) Or Char_to_Add_after_S = Chr(11) Or Char_to_Add_after_S = Chr(12) Or Char_to_Add_after_S = Chr(13) Then
+        If Char_to_Add_after_S = vbTab Or Char_to_Add_after_S = vbLf Or Char_to_Add_after_S = vbVerticalTab Or Char_to_Add_after_S = vbFormFeed Or Char_to_Add_after_S = vbCr Then
             W_Range.MoveStart()
         End If
 
         On Error GoTo Move_To_Previous_Sentence
 
         'Remove the line termination char and.or carriage returns from current sentence
-        While W_Range.Text.Substring(0, 1) = Chr(13) Or W_Range.Text.Substring(0, 1) = Chr(10) Or W_Range.Text.Substring(0, 1) = Chr(9)
+        While W_Range.Text.Substring(0, 1) = vbCr Or W_Range.Text.Substring(0, 1) = vbLf Or W_Range.Text.Substring(0, 1) = vbTab
             W_Range.MoveStart()
         End While
 
-        If W_Range.Text.Substring(W_Range.Text.Length - 1, 1) = Chr(13) Or W_Range.Text.Substring(W_Range.Text.Length - 1, 1) = Chr(10) Or W_Range.Text.Substring(W_Range.Text.Length - 1, 1) = Chr(9) Then
+        If W_Range.Text.Substring(W_Range.Text.Length - 1, 1) = vbCr Or W_Range.Text.Substring(W_Range.Text.Length - 1, 1) = vbLf Or W_Range.Text.Substring(W_Range.Text.Length - 1, 1) = vbTab Then
             W_Range.MoveEnd(Count:=-1)
         End If
 

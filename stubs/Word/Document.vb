@@ -62,7 +62,7 @@ Namespace Microsoft.Office.Interop.Word
         Friend Sub New(app As Application, storyType As WdStoryType)
             _app = app
             _storyType = storyType
-            _chars.Add(New DocChar(ChrW(13), MarkKind.None, False, DefaultFormat()))
+            _chars.Add(New DocChar(ControlChars.Cr, MarkKind.None, False, DefaultFormat()))
             _selection = New Selection(Me)
         End Sub
 
@@ -185,7 +185,7 @@ Namespace Microsoft.Office.Interop.Word
             Next
             ' The story ends with a paragraph mark, also after a table.
             If _chars.Count = 0 OrElse _chars(_chars.Count - 1).Kind <> MarkKind.None Then
-                _chars.Add(New DocChar(ChrW(13), MarkKind.None, False, DefaultFormat()))
+                _chars.Add(New DocChar(ControlChars.Cr, MarkKind.None, False, DefaultFormat()))
             End If
             Changed()
             _savedVersion = _version
