@@ -9,14 +9,13 @@ Public Class MT_Translation_Frm
         System.Threading.SynchronizationContext.SetSynchronizationContext(Nothing)
         Try
 
-            Dim Property1 As New LanguageServiceClient
-            Property1 = New LanguageServiceClient
+            Dim Translator_Client As New LanguageServiceClient
 
             ' The whole request runs inside Load. "Success" is recorded only if Translate returns
             ' without throwing.
-            Trjm_Form.MT_Target_Text = Property1.Translate("YOUR_TRANSLATOR_APP_ID", _
-                                                            Trjm_Form.MT_Source_Text, Trjm_Form.Source_Language, _
-                                                            Trjm_Form.Target_Language)
+            Trjm_Form.MT_Target_Text = Translator_Client.Translate("YOUR_TRANSLATOR_APP_ID", _
+                                                                    Trjm_Form.MT_Source_Text, Trjm_Form.Source_Language, _
+                                                                    Trjm_Form.Target_Language)
             Trjm_Form.MT_Warning_Result = "Success"
 
         Catch ex As Exception

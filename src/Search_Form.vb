@@ -1,5 +1,4 @@
 Public Class Search_Form
-    Dim counter As Integer = 1
     Dim TM_counter As Integer = 1
     Dim Glossary_Counter As Integer = 1
 
@@ -37,8 +36,6 @@ Public Class Search_Form
         Results_Label.UseWaitCursor = True
         ' Each TM batch replaces the previous one rather than adding to it.
         Results_Label.Text = ""
-        Dim searched_word As String = ""
-        Dim results As String = ""
         Dim Match_Count As Integer = 0
         ' TM_counter is kept between calls, so each '>>' click continues from the segment after
         ' the last one scanned. Scanning starts at index 1 and stops after Last_Seg_No, or once

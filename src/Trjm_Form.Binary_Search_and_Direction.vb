@@ -177,10 +177,8 @@ Partial Public Class Trjm_Form
 
     End Function
     Private Function First_15_of_Prev_Eng()
-        Dim Temp_Eng As String
         If Seg_counter > 1 Then
-            Temp_Eng = pad_to_length(Active_TM_Eng(Seg_counter - 1))
-            Return (Temp_Eng.Substring(0, Length_of_Comparison_Substring))
+            Return (pad_to_length(Active_TM_Eng(Seg_counter - 1)).Substring(0, Length_of_Comparison_Substring))
         Else
             ' There is nothing before segment 1, so spaces of the comparison length are returned.
             ' They equal only a source prefix that is all blank.
@@ -189,25 +187,18 @@ Partial Public Class Trjm_Form
 
     End Function
     Private Function First_15_of_Next_Eng()
-        Dim Temp_Eng As String
         If Seg_counter < Last_Seg_No Then
-            Temp_Eng = pad_to_length(Active_TM_Eng(Seg_counter + 1))
-            Return (Temp_Eng.Substring(0, Length_of_Comparison_Substring))
+            Return (pad_to_length(Active_TM_Eng(Seg_counter + 1)).Substring(0, Length_of_Comparison_Substring))
         Else
             Return (Replicate(" ", Length_of_Comparison_Substring))
         End If
 
     End Function
     Private Function First_15_of_Eng()
-        Dim Temp_Eng As String
-        Temp_Eng = pad_to_length(Eng)
-        Return (Temp_Eng.Substring(0, Length_of_Comparison_Substring))
+        Return (pad_to_length(Eng).Substring(0, Length_of_Comparison_Substring))
     End Function
     Private Function First_15_of_Src()
-        Dim Temp_Src As String
-
-        Temp_Src = pad_to_length(Src_Sentence)
-        Return (Temp_Src.Substring(0, Length_of_Comparison_Substring))
+        Return (pad_to_length(Src_Sentence).Substring(0, Length_of_Comparison_Substring))
     End Function
     ''' <summary>
     ''' Pads to one more than the comparison length so Substring(0, length) never runs past the end.
@@ -646,11 +637,6 @@ Successful_Hit:
         Change_TM_Direction()
     End Sub
     Public Sub Change_TM_Direction()
-        Dim Backup_Left_Seg_Loc, Backup_Right_Seg_Loc As Integer
-
-        Backup_Left_Seg_Loc = Left_Seg_Box_Label.Top
-        Backup_Right_Seg_Loc = Right_Seg_Box_Label.Top
-
         say("Changing TM Direction ..")
 
         If Active_TM = "" Then

@@ -260,25 +260,24 @@ Bad_Seg:
         If Glossary_Has_Been_Changed = False Then MsgBox("No changes have been made to the glossary.") : Un_say() : Exit Sub
         say("Saving, please wait..")
         'To save the glossary to the last saved path (may differ from that which is flagged active)
-        Dim unit As New StringBuilder, open_file As Integer
+        Dim FreeFileNumber As Integer
 
-        open_file = FreeFile()
+        FreeFileNumber = FreeFile()
 
         ' Errors while opening or writing go to write_error; the handler is switched before
         ' the close. On either error the changed flag stays True, so a later close tries the
         ' save again.
         On Error GoTo write_error
 
-        FileOpen(open_file, Active_Glossary, OpenMode.Output, OpenAccess.Default)
+        FileOpen(FreeFileNumber, Active_Glossary, OpenMode.Output, OpenAccess.Default)
 
-        unit.Clear()
-        Dim unt As Object = 0
-        ' unt is raised before use, so indices 1 to Length - 1 are written and index 0 never
-        ' is.
-        Do While unt < Active_Glossary_Eng.Length - 1
-            unt = unt + 1
-            Active_Glossary_Current_Eng = LTrim(Trim(Active_Glossary_Eng(unt)))
-            Active_Glossary_Current_Arb = LTrim(Trim(Active_Glossary_Arb(unt)))
+        Dim glossary_row As Integer = 0
+        ' glossary_row is raised before use, so indices 1 to Length - 1 are written and index 0
+        ' never is.
+        Do While glossary_row < Active_Glossary_Eng.Length - 1
+            glossary_row = glossary_row + 1
+            Active_Glossary_Current_Eng = LTrim(Trim(Active_Glossary_Eng(glossary_row)))
+            Active_Glossary_Current_Arb = LTrim(Trim(Active_Glossary_Arb(glossary_row)))
             If Active_Glossary_Current_Eng > " " And Active_Glossary_Current_Arb > " " Then
                 'Remove stray spaces and other rubbish
                 Active_Glossary_Current_Eng = Replace(Active_Glossary_Current_Eng, vbCr, " ")
@@ -292,26 +291,24 @@ Bad_Seg:
                 Active_Glossary_Current_Arb = Replace(Active_Glossary_Current_Arb, "   ", " ")
                 Active_Glossary_Current_Arb = Replace(Active_Glossary_Current_Arb, "  ", " ")
 
-                unit.Append(Active_Glossary_Current_Eng + vbTab + Active_Glossary_Current_Arb)
-                PrintLine(open_file, unit.ToString)
-                unit.Clear()
+                PrintLine(FreeFileNumber, Active_Glossary_Current_Eng + vbTab + Active_Glossary_Current_Arb)
 
             End If
 
         Loop
         On Error GoTo read_error
-        FileClose(open_file) : Glossary_Has_Been_Changed = False
+        FileClose(FreeFileNumber) : Glossary_Has_Been_Changed = False
         Un_say()
         Exit Sub
 
 write_error:
         MsgBox("Could not open disk file.  Please check if file is not used by another person or process.")
-        MsgBox(open_file & ": " & Active_Glossary)
-        FileClose(open_file)
+        MsgBox(FreeFileNumber & ": " & Active_Glossary)
+        FileClose(FreeFileNumber)
         Un_say() : Exit Sub
 read_error:
         MsgBox("Could not save to the disk file.  Please check if file is not used by another person or process.")
-        MsgBox(open_file & ": " & Active_Glossary)
+        MsgBox(FreeFileNumber & ": " & Active_Glossary)
         Un_say() : Exit Sub
 
     End Sub
@@ -386,10 +383,9 @@ read_error:
         unimported = My.Computer.FileSystem.GetFileInfo(OpenDialog.FileName)
         lngth = unimported.Length
         'Open save file for unimported segments
-        Dim f_nm, save_file As String
+        Dim save_file As String
         ' The directory name is joined without a separator, so it must already end in one.
         save_file = Last_TM_Directory_Name & "Unimported_Segments_1.txt"
-        f_nm = save_file
         If File.Exists(save_file) = True Then
             Dim num As Integer = 1
             While File.Exists(save_file) = True

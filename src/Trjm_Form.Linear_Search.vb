@@ -81,7 +81,6 @@ Partial Public Class Trjm_Form
         End If
     End Sub
     Public Sub Search_Optimized()
-        Dim Closest_Seg As Integer = 0
         Dim Counter_1 As Integer = 0
         Dim Results(1) As Integer
         Dim Percentages(1) As Long
@@ -185,7 +184,6 @@ Partial Public Class Trjm_Form
         If Trns_Form.Closest_Percentage_1 > 95 Then
             Exit Sub
         End If
-        Dim Closest_Seg As Integer = 0
         Dim Counter_1 As Integer = 0
         Dim Results(1) As Integer
         Dim Percentages(1) As Long
@@ -273,7 +271,6 @@ Partial Public Class Trjm_Form
         If Trns_Form.Closest_Percentage_1 > 95 Then
             Exit Sub
         End If
-        Dim Closest_Seg As Integer = 0
         Dim Counter_1 As Integer = 0
         Dim Results(1) As Integer
         Dim Percentages(1) As Long
@@ -383,7 +380,6 @@ Partial Public Class Trjm_Form
         If Trns_Form.Closest_Percentage_1 > 95 Then
             Exit Sub
         End If
-        Dim Closest_Seg As Integer = 0
         Dim Counter_1 As Integer = 0
         Dim Results(1) As Integer
         Dim Percentages(1) As Long

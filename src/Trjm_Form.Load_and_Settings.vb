@@ -7,13 +7,11 @@ Partial Public Class Trjm_Form
     ''' English pair, so the two arrays stay index-aligned.
     ''' </summary>
     Public Function Sort_Arrays()
-        Dim myReverserClass_OBJ As New myReverserClass
-        Array.Sort(Active_TM_Eng, Active_TM_Arb, myReverserClass_OBJ)
+        Array.Sort(Active_TM_Eng, Active_TM_Arb, New myReverserClass)
     End Function
 
     Public Function Sort_Glossary_Arrays()
-        Dim myReverserClass_OBJ As New myReverserClass
-        Array.Sort(Active_Glossary_Eng, Active_Glossary_Arb, myReverserClass_OBJ)
+        Array.Sort(Active_Glossary_Eng, Active_Glossary_Arb, New myReverserClass)
     End Function
 
 

@@ -224,8 +224,7 @@ Partial Public Class Trjm_Form
 
     Sub change_font(ByVal m_control As System.windows.Forms.Control, ByVal m_font_name As String, ByVal m_font_size As Integer)
         ' The size is taken in points. A size of 0 makes the Font constructor throw.
-        Dim newFont As System.Drawing.Font = New System.Drawing.Font(m_font_name, m_font_size)
-        m_control.Font = newFont
+        m_control.Font = New System.Drawing.Font(m_font_name, m_font_size)
     End Sub
 
     Function open_dialog(ByVal Dialog_Title As String, ByVal should_check As Boolean, ByVal m_Initial_Directory As String, ByVal m_Default_Extension As String)
@@ -265,12 +264,9 @@ Partial Public Class Trjm_Form
     End Function
 
     Function Get_Last_Path()
-        Dim last_path
         ' Strips the file name off the full path and keeps the trailing separator, e.g.
         ' "C:\TM\a.txt" gives "C:\TM\".
-        last_path = OpenDialog.FileName.Substring(0, Len(OpenDialog.FileName) - Len(OpenDialog.SafeFileName))
-
-        Return last_path
+        Return OpenDialog.FileName.Substring(0, Len(OpenDialog.FileName) - Len(OpenDialog.SafeFileName))
     End Function
 
     Sub Change_to_fullstop(ByVal m_text As String)
@@ -342,7 +338,6 @@ Partial Public Class Trjm_Form
 
     Sub Save_TM()
         Dim FreeFileNumber As Integer
-        Dim text1 As String
         Dim line As Object
         Dim Shown_Eng As String = Eng, Shown_Arb As String = Arb
 
@@ -421,9 +416,7 @@ Partial Public Class Trjm_Form
                 Arb = Replace(Arb, vbTab, " ")
                 Arb = Replace(Arb, "   ", " ")
                 Arb = Replace(Arb, "  ", " ")
-                text1 = Eng & vbTab & Arb
-
-                PrintLine(FreeFileNumber, text1)
+                PrintLine(FreeFileNumber, Eng & vbTab & Arb)
             End If
         End While
         Eng = Shown_Eng : Arb = Shown_Arb
@@ -454,7 +447,6 @@ CannotSave:
 
     Sub OLD_Save_TM()
         Dim FreeFileNumber As Integer
-        Dim text1 As String
         Dim line As Object
 
         say("Saving the TM")
@@ -492,9 +484,7 @@ CannotSave:
                 Arb = Replace(Arb, vbTab, " ")
                 Arb = Replace(Arb, "   ", " ")
                 Arb = Replace(Arb, "  ", " ")
-                text1 = Eng & vbTab & Arb
-
-                PrintLine(FreeFileNumber, text1)
+                PrintLine(FreeFileNumber, Eng & vbTab & Arb)
             End If
         End While
 

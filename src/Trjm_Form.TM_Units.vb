@@ -123,7 +123,6 @@ L0:
     ''' </summary>
     Public Sub Read_Chosen_TM_from_Disk_File()
         Seg_counter = 0
-        Dim FI As FileInfo
         Dim total_so_far As Integer = 0
         Dim New_File_Length As Integer
 
@@ -132,8 +131,7 @@ L0:
         File_Open_ProgBar.Minimum = 0
         File_Open_ProgBar.Visible = True
 
-        FI = My.Computer.FileSystem.GetFileInfo(Active_TM)
-        New_File_Length = FI.Length
+        New_File_Length = My.Computer.FileSystem.GetFileInfo(Active_TM).Length
         TM_Has_Been_Changed = False
 
         While Not EOF(1)

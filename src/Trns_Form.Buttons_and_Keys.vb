@@ -193,10 +193,6 @@ Partial Public Class Trns_Form
     ''' both are new, i.e. neither has been translated before.
     ''' </summary>
     Private Sub Expand_Btn2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Expand_Btn2.Click
-        Dim v As Word.Range
-
-        v = Trjm_Form.App.Selection.Range
-
         If Is_Current_Sentence_New() And Is_Next_Sentence_New() Then
             Select_Until_End_Of_Next_Sentence()
 
@@ -225,10 +221,6 @@ Partial Public Class Trns_Form
     ''' read again from there.
     ''' </summary>
     Private Sub Shrink_Btn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Shrink_Btn.Click
-        Dim v As Word.Range
-
-        v = Trjm_Form.App.Selection.Range
-
         If Is_Current_Sentence_New() Then
             Unread_Sentence("Backward")
             Translate_Next_Sentence()
@@ -621,8 +613,6 @@ Partial Public Class Trns_Form
     ''' but the sentence is still searched again.
     ''' </summary>
     Private Sub Change_Search_Type_Btn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Change_Search_Type_Btn.Click
-        Dim temp_Freeze_Current_Sentences_on_Deactivation_and_Activation As Boolean = Freeze_Current_Sentences_on_Deactivation_and_Activation
-
         ' The current sentence is released and the match colour reset before switching, so no
         ' result from the old search type stays on screen.
         Unread_Sentence("Backward")

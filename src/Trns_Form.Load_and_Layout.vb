@@ -35,13 +35,10 @@ Partial Public Class Trns_Form
         Update_Sizes_Arrays()
 
 
-        Dim MySrcFont As New System.Drawing.Font(Trjm_Form.Source_Segment_Display_Font_Name, Trjm_Form.Source_Segment_Display_Font_Size)
-        Dim MyTrgFont As New System.Drawing.Font(Trjm_Form.Target_Segment_Display_Font_Name, Trjm_Form.Target_Segment_Display_Font_Size)
-        Dim MyOldFont As New System.Drawing.Font(Trjm_Form.Old_Src_Box_Font_Name, Trjm_Form.Old_Src_Box_Font_Size)
-        Source_Box.Font = MySrcFont
-        Target_Box.Font = MyTrgFont
+        Source_Box.Font = New System.Drawing.Font(Trjm_Form.Source_Segment_Display_Font_Name, Trjm_Form.Source_Segment_Display_Font_Size)
+        Target_Box.Font = New System.Drawing.Font(Trjm_Form.Target_Segment_Display_Font_Name, Trjm_Form.Target_Segment_Display_Font_Size)
 
-        Old_Source_Box.Font = MyOldFont
+        Old_Source_Box.Font = New System.Drawing.Font(Trjm_Form.Old_Src_Box_Font_Name, Trjm_Form.Old_Src_Box_Font_Size)
 
 
         '*** Important ***   Remember never to have both deactivation and activation of the Translator's form freezing the current sentences above at the same time  *** 
@@ -355,7 +352,6 @@ Partial Public Class Trns_Form
         ' The flag is saved because the message box takes focus, which fires the form's
         ' deactivation and activation handlers.
         Dim Saved_State As Boolean = Freeze_Current_Sentences_on_Deactivation_and_Activation
-        Dim Answer As Microsoft.VisualBasic.MsgBoxResult
 
         If Trjm_Form.App.ActiveDocument.Revisions.Count >= 1 Then
             ' The vbLf + vbCr pairs give blank lines between the paragraphs in the message
@@ -367,8 +363,7 @@ Partial Public Class Trns_Form
             ' The freeze flag is kept off while the dialog is open, then restored below.
             Freeze_Current_Sentences_on_Deactivation_and_Activation = False
 
-            Answer = MsgBox(message, MsgBoxStyle.OkCancel, "Warning ..")
-            If Answer = MsgBoxResult.Ok Then
+            If MsgBox(message, MsgBoxStyle.OkCancel, "Warning ..") = MsgBoxResult.Ok Then
                 Trjm_Form.App.ActiveDocument.Revisions.AcceptAll()
 
             Else

@@ -113,7 +113,6 @@ Partial Public Class Trns_Form
 
         ' check if we are going before the top row of the table
         Dim m_Range As Word.Range
-        Dim m_Counter As Integer
 
         ' Any error in this function closes the form and returns False.
         On Error GoTo Error_Before_Top

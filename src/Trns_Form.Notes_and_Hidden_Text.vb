@@ -49,7 +49,6 @@ Partial Public Class Trns_Form
     ''' </summary>
     Private Sub Copy_Selection_Footnotes_and_Endnotes_to_Arrays()
         Dim Footnote_Counter As Integer = 0
-        Dim Footnote_Temp_String As String = ""
         Dim Type_Of_Text As Word.WdStoryType = Trjm_Form.App.Selection.StoryType
         If Type_Of_Text = Word.WdStoryType.wdMainTextStory Then
 
@@ -59,12 +58,10 @@ Partial Public Class Trns_Form
             Do While Footnote_Counter < Trjm_Form.App.Selection.Footnotes.Count
 
                 ReDim Preserve Footnotes_Text(Footnote_Counter)
-                Footnote_Temp_String = Trjm_Form.App.Selection.Footnotes(Footnote_Counter + 1).Range.Text
-                Footnotes_Text(Footnote_Counter) = Footnote_Temp_String
+                Footnotes_Text(Footnote_Counter) = Trjm_Form.App.Selection.Footnotes(Footnote_Counter + 1).Range.Text
                 Footnote_Counter = Footnote_Counter + 1
 
             Loop
-            Footnote_Temp_String = ""
             Footnote_Counter = 1
             ' The counter stays at 1. Each Delete shrinks Count, so note 1 is deleted again until
             ' none are left.
@@ -79,8 +76,7 @@ Partial Public Class Trns_Form
             Do While Footnote_Counter < Trjm_Form.App.Selection.Endnotes.Count
 
                 ReDim Preserve Endnotes_Text(Footnote_Counter)
-                Footnote_Temp_String = Trjm_Form.App.Selection.Endnotes(Footnote_Counter + 1).Range.Text
-                Endnotes_Text(Footnote_Counter) = Footnote_Temp_String
+                Endnotes_Text(Footnote_Counter) = Trjm_Form.App.Selection.Endnotes(Footnote_Counter + 1).Range.Text
                 Footnote_Counter = Footnote_Counter + 1
 
             Loop
@@ -90,9 +86,6 @@ Partial Public Class Trns_Form
             Loop
         End If
 
-
-        If Trjm_Form.App.Selection.Information(Word.WdInformation.wdInFootnoteEndnotePane) Then
-        End If
     End Sub
 
     ''' <summary>
@@ -242,7 +235,6 @@ Partial Public Class Trns_Form
     ''' width and spacing.
     ''' </summary>
     Private Sub Minimize_Hidden_Text()
-        Dim InitText As String
         With Trjm_Form.App.ActiveDocument.Range.Find
             .ClearFormatting()
             .Text = ""
@@ -270,10 +262,9 @@ Partial Public Class Trns_Form
             End With
             .Execute(Forward:=True, Replace:=Word.WdReplace.wdReplaceAll)
         End With
-        InitText = vbCr & " "
         With Trjm_Form.App.ActiveDocument.Range.Find
             .ClearFormatting()
-            .Text = InitText
+            .Text = vbCr & " "
 
             With .Replacement
                 .Text = vbCr
