@@ -11,18 +11,18 @@ Partial Public Class Trjm_Form
         'This approach searches the whole TM and gives the user the closest matches top by top
         Dim Search_Counter As Integer = 0
         ' Index 0, and the slot above the newest hit, stay 0. After sorting, these zeros fall to
-        ' the bottom and the real hits fill the top Old_TU positions.
+        ' the bottom and the real hits fill the top Hit_Counter positions.
         Dim Closest_Array(1) As Integer
         Dim Closest_Value_Array(1) As Long
 
         Search_Result = 0
-        Dim Old_TU As Integer = 0
-        Dim Good_Choice_Strait_Hit As Integer
+        Dim Hit_Counter As Integer = 0
+        Dim Good_Choice_Straight_Hit As Integer
 
         ReDim Closest_Array(1)
         ReDim Closest_Value_Array(1)
 
-        Good_Choice_Strait_Hit = Seg_counter
+        Good_Choice_Straight_Hit = Seg_counter
 
         Trns_Form.Closest_1.Visible = False
         Trns_Form.Closest_2.Visible = False
@@ -37,7 +37,7 @@ Partial Public Class Trjm_Form
         Trns_Form.Closest_Percentage_3 = 0
         Trns_Form.Closest_Percentage_4 = 0
 
-        Seg_counter = Good_Choice_Strait_Hit
+        Seg_counter = Good_Choice_Straight_Hit
 
         Go_To_Last_Seg()
 
@@ -46,13 +46,13 @@ Partial Public Class Trjm_Form
         While Seg_counter > 0
             Search_Result = Sen_Compare(Eng, Src_Sentence)
             If Search_Result > 0 Then
-                Old_TU += 1
+                Hit_Counter += 1
 
-                ReDim Preserve Closest_Array(Old_TU + 1)
-                ReDim Preserve Closest_Value_Array(Old_TU + 1)
+                ReDim Preserve Closest_Array(Hit_Counter + 1)
+                ReDim Preserve Closest_Value_Array(Hit_Counter + 1)
 
-                Closest_Array(Old_TU) = Seg_counter
-                Closest_Value_Array(Old_TU) = Search_Result
+                Closest_Array(Hit_Counter) = Seg_counter
+                Closest_Value_Array(Hit_Counter) = Search_Result
             Else
             End If
 
@@ -77,22 +77,22 @@ Partial Public Class Trjm_Form
         End If
         Trns_Form.Reflect_Result_In_Color(Search_Result)
 
-        If Old_TU > 1 Then
+        If Hit_Counter > 1 Then
             Trns_Form.Closest_Seg_1 = Closest_Array(UBound(Closest_Array))
             Trns_Form.Closest_Percentage_1 = Closest_Value_Array(UBound(Closest_Value_Array))
             Trns_Form.Closest_Seg_2 = Closest_Array(UBound(Closest_Array) - 1)
             Trns_Form.Closest_Percentage_2 = Closest_Value_Array(UBound(Closest_Value_Array) - 1)
-            If Old_TU > 2 Then
+            If Hit_Counter > 2 Then
                 Trns_Form.Closest_Seg_3 = Closest_Array(UBound(Closest_Array) - 2)
                 Trns_Form.Closest_Percentage_3 = Closest_Value_Array(UBound(Closest_Value_Array) - 2)
-                If Old_TU > 3 Then
+                If Hit_Counter > 3 Then
                     Trns_Form.Closest_Seg_4 = Closest_Array(UBound(Closest_Array) - 3)
                     Trns_Form.Closest_Percentage_4 = Closest_Value_Array(UBound(Closest_Value_Array) - 3)
                 End If
             End If
         End If
 
-        Good_Choice_Strait_Hit = Seg_counter
+        Good_Choice_Straight_Hit = Seg_counter
 
         ' The candidate buttons appear only when a second segment scored above zero. A single hit
         ' is shown without a choice.
@@ -111,7 +111,7 @@ Partial Public Class Trjm_Form
         If Search_Counter > 0 Then
             Seg_counter = Search_Counter
         Else
-            Seg_counter = Good_Choice_Strait_Hit
+            Seg_counter = Good_Choice_Straight_Hit
         End If
 
         Load_and_Display_TU()
@@ -270,16 +270,16 @@ Partial Public Class Trjm_Form
     End Sub
     Public Sub Search_Binary()
 
-        Dim Middle_of_Seg_Range As Integer
+        Dim Best_Seg As Integer
         Dim Closest_Array(1) As Integer
         Dim Closest_Value_Array(1) As Long
         Dim Temp_Middle_ofRange As Double = Last_Seg_No
 
-        Dim Good_Choice_Strait_Hit, Beginning_of_Matching_Range, End_of_Matching_Range As Integer
+        Dim Good_Choice_Straight_Hit, Beginning_of_Matching_Range, End_of_Matching_Range As Integer
 
         Beginning_of_Matching_Range = 1
-        Middle_of_Seg_Range = 0
-        Good_Choice_Strait_Hit = Seg_counter
+        Best_Seg = 0
+        Good_Choice_Straight_Hit = Seg_counter
         End_of_Matching_Range = Last_Seg_No
         ReDim Closest_Array(1)
         ReDim Closest_Value_Array(1)
@@ -341,7 +341,7 @@ Partial Public Class Trjm_Form
 Go_to_end_of_range:
             Dim Hit_Counter As Object
 
-            Good_Choice_Strait_Hit = Seg_counter
+            Good_Choice_Straight_Hit = Seg_counter
             ' Prefix-equal segments sit together in the sorted TM, so walking outward from the hit
             ' in both directions gives the whole block to score.
             While String.Compare(First_15_of_Prev_Eng, First_15_of_Src, True) = 0 And Seg_counter > 1
@@ -351,7 +351,7 @@ Go_to_end_of_range:
             Beginning_of_Matching_Range = Seg_counter
 
             ' Restored so the forward walk starts from the same hit.
-            Seg_counter = Good_Choice_Strait_Hit
+            Seg_counter = Good_Choice_Straight_Hit
 
             While String.Compare(First_15_of_Next_Eng, First_15_of_Src, True) = 0 And Seg_counter < Last_Seg_No
                 Seg_counter = Seg_counter + 1
@@ -360,7 +360,7 @@ Go_to_end_of_range:
             End_of_Matching_Range = Seg_counter
 
 
-            Seg_counter = Good_Choice_Strait_Hit
+            Seg_counter = Good_Choice_Straight_Hit
 
             '' Adding the chance to change the initial hit with all hits that are equal in the first 15 characters to the source
 Successful_Hit:
@@ -393,7 +393,7 @@ Successful_Hit:
             Search_Result = Closest_Value_Array(UBound(Closest_Value_Array))
             Seg_counter = Closest_Array(UBound(Closest_Array))
             Load_and_Display_TU()
-            Middle_of_Seg_Range = Seg_counter
+            Best_Seg = Seg_counter
             ' The best candidate is recorded even when it scored 0.
             Trns_Form.Closest_Seg_1 = Closest_Array(UBound(Closest_Array))
             Trns_Form.Closest_Percentage_1 = Closest_Value_Array(UBound(Closest_Value_Array))
@@ -436,7 +436,7 @@ Successful_Hit:
             End If
 
             Trns_Form.Closest_1.Checked = True
-            Seg_counter = Middle_of_Seg_Range
+            Seg_counter = Best_Seg
             Load_and_Display_TU()
             ' Taken after the final load so it matches the segment left on screen.
             Old_Arb = Trim(Arb_Seg.Text)
@@ -459,7 +459,7 @@ Successful_Hit:
     Private Function Sen_Compare(ByVal Compared_To As String, ByVal Compared As String) As Integer
         Dim Match_Per_Value As Long = 0
         Dim Compared_Word As String
-        Dim Compare_From_Sentences As Integer = 20
+        Dim Match_Threshold As Integer = 20
 
         ' When given two strings this function will return in percentage the general match of 'Compared' with the source 'Compared_To'. It will handle dups as well.
         ' For 'True' comparison we will assume general guideline for translations; Overlaps and dups lower the quality of translation since additional time need to be spent
@@ -483,7 +483,7 @@ Successful_Hit:
         Next
 
         ' A total of 20 or below gives 0 without running the penalty pass.
-        If Match_Per_Value > Compare_From_Sentences Then
+        If Match_Per_Value > Match_Threshold Then
 
             ' Each Compared_To word missing from Compared removes its weight. The total can drop
             ' below zero, and it then ends as 0.
@@ -499,7 +499,7 @@ Successful_Hit:
 
         If Match_Per_Value > 98.9 Then
             Match_Per_Value = 100
-        ElseIf Match_Per_Value < Compare_From_Sentences Then
+        ElseIf Match_Per_Value < Match_Threshold Then
             Match_Per_Value = 0
         End If
 
@@ -527,22 +527,22 @@ Successful_Hit:
     End Function
     Function Remove_Blanks_from_Array(ByVal m_array() As String)
         'This function gets an array and returns with it with no empty units
-        Dim AdvancePostion As Integer
+        Dim AdvancePosition As Integer
         Dim m_Temp(1) As String
         MsgBox("Removing blanks")
 
-        AdvancePostion = 0
+        AdvancePosition = 0
         For i = 0 To m_array.Length - 1
             ' The string comparison keeps entries that sort above a single space, so empty and
             ' Nothing entries are dropped.
             If m_array(i) > " " Then
-                m_Temp(AdvancePostion) = m_array(i)
-                AdvancePostion += 1
+                m_Temp(AdvancePosition) = m_array(i)
+                AdvancePosition += 1
                 ' The array grows one slot ahead of the last entry; the spare slot is cut off below.
-                ReDim Preserve m_Temp(AdvancePostion)
+                ReDim Preserve m_Temp(AdvancePosition)
             End If
         Next
-        ReDim Preserve m_Temp(AdvancePostion - 1)
+        ReDim Preserve m_Temp(AdvancePosition - 1)
 
         Return (m_Temp)
 

@@ -4,16 +4,16 @@ Partial Public Class Trjm_Form
     Inherits System.Windows.Forms.Form
 
     Private Sub Swap_Glossary_Arrays()
-        Dim dum() As String
+        Dim Temp_Glossary_Arr() As String
         ' The temporary copy keeps the English side while the English array is overwritten
         ' with the Arabic one.
-        ReDim dum(Active_Glossary_Eng.Length - 1)
+        ReDim Temp_Glossary_Arr(Active_Glossary_Eng.Length - 1)
         'Swap English and Arabic
-        Active_Glossary_Eng.CopyTo(dum, 0)
+        Active_Glossary_Eng.CopyTo(Temp_Glossary_Arr, 0)
         ReDim Active_Glossary_Eng(Active_Glossary_Arb.Length - 1)
         Active_Glossary_Arb.CopyTo(Active_Glossary_Eng, 0)
-        ReDim Active_Glossary_Arb(dum.Length - 1)
-        dum.CopyTo(Active_Glossary_Arb, 0)
+        ReDim Active_Glossary_Arb(Temp_Glossary_Arr.Length - 1)
+        Temp_Glossary_Arr.CopyTo(Active_Glossary_Arb, 0)
         'Re_sort
         Sort_Glossary_Arrays()
         ' Marked as changed so the swapped direction is written at save or close.
@@ -47,12 +47,12 @@ Partial Public Class Trjm_Form
     Private Sub Reverse_Btn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Reverse_Btn.Click
         'Reverse current segment translation
         If Active_TM = "" Then MsgBox("Open or create a TM first") : Exit Sub
-        Dim dum As String
+        Dim Temp_Eng As String
         ' Only the current segment is swapped. The display is reloaded so it matches the
         ' arrays.
-        dum = Active_TM_Eng(Seg_counter)
+        Temp_Eng = Active_TM_Eng(Seg_counter)
         Active_TM_Eng(Seg_counter) = Active_TM_Arb(Seg_counter)
-        Active_TM_Arb(Seg_counter) = dum
+        Active_TM_Arb(Seg_counter) = Temp_Eng
         Load_and_Display_TU()
         TM_Has_Been_Changed = True
     End Sub
@@ -118,12 +118,12 @@ Partial Public Class Trjm_Form
     End Sub
 
     Sub Display_Glossary_in_Open_Glossary_Form() 'Display the glossary in the table
-        Dim glossary_row As Integer, row_str As String, cced As Integer
+        Dim glossary_row As Integer, row_str As String, Row_Width As Integer
         Open_Glossary_Form.Visible = True
         Open_Glossary_Form.TopMost = True
         Open_Glossary_Form.Glossary_Display_Box.Text = ""
         'Display it on the table
-        cced = 84
+        Row_Width = 84
         row_str = ""
         glossary_row = 1
         ' Starts after the unused slot 0 and stops after the array's last index or index 200, so
@@ -131,7 +131,7 @@ Partial Public Class Trjm_Form
         ' Mono's RichTextBox also takes as a line break.
         Do While glossary_row < Active_Glossary_Eng.Length And glossary_row < 201
             If Active_Glossary_Eng(glossary_row) > "" And Active_Glossary_Arb(glossary_row) > "" Then
-                row_str = pad_or_cut_to_specified_length(Active_Glossary_Eng(glossary_row), cced / 2) & vbTab & vbTab & pad_or_cut_to_specified_length(Active_Glossary_Arb(glossary_row), cced / 2) & vbLf
+                row_str = pad_or_cut_to_specified_length(Active_Glossary_Eng(glossary_row), Row_Width / 2) & vbTab & vbTab & pad_or_cut_to_specified_length(Active_Glossary_Arb(glossary_row), Row_Width / 2) & vbLf
                 Open_Glossary_Form.Glossary_Display_Box.Text = Open_Glossary_Form.Glossary_Display_Box.Text & row_str
             End If
             glossary_row = glossary_row + 1
@@ -353,7 +353,7 @@ read_error:
     End Sub
 
     Function Open_and_Read_Source_TMX_TM() As Boolean
-        Dim unimported As FileInfo, lngth As Integer
+        Dim imported_file As FileInfo, lngth As Integer
         'Initialize progress bar
         Dim bytes_done As Integer : bytes_done = 0
         With File_Open_ProgBar
@@ -369,8 +369,8 @@ read_error:
             If MsgBox(msg, MsgBoxStyle.OkCancel, "A TM is open") = MsgBoxResult.Cancel Then File_Open_ProgBar.Visible = False : Exit Function
         End If
 
-        Dim the_unimported_text As String
-        the_unimported_text = ""
+        Dim tu_status As String
+        tu_status = ""
         If open_dialog("Open the TM to be imported", True, Last_TM_Directory_Name, "*.*") = False Then
             Open_and_Read_Source_TMX_TM = False
             File_Open_ProgBar.Visible = False
@@ -380,20 +380,20 @@ read_error:
 
         End If
         'Open file info to read length
-        unimported = My.Computer.FileSystem.GetFileInfo(OpenDialog.FileName)
-        lngth = unimported.Length
+        imported_file = My.Computer.FileSystem.GetFileInfo(OpenDialog.FileName)
+        lngth = imported_file.Length
         'Open save file for unimported segments
         Dim save_file As String
         ' The directory name is joined without a separator, so it must already end in one.
         save_file = Last_TM_Directory_Name & "Unimported_Segments_1.txt"
         If File.Exists(save_file) = True Then
-            Dim num As Integer = 1
+            Dim suffix_no As Integer = 1
             While File.Exists(save_file) = True
-                num = num + 1
+                suffix_no = suffix_no + 1
                 ' Str puts a leading space before positive numbers, hence the Trim. The last
                 ' five characters "1.txt" are replaced, so if _1 exists the next name tried is
                 ' _2.txt.
-                save_file = save_file.Substring(0, Len(save_file) - 5) & LTrim(Trim(Str(num))) & ".txt"
+                save_file = save_file.Substring(0, Len(save_file) - 5) & LTrim(Trim(Str(suffix_no))) & ".txt"
             End While
         End If
         FileOpen(3, save_file, OpenMode.Append)
@@ -404,10 +404,10 @@ read_error:
         Seg_counter = Last_Seg_No
         ' Read_Next_TMX_TU reports "Good", "Incomplete TU" or "End of file"; only the last
         ' ends the loop.
-        Do Until the_unimported_text = "End of file"
-            the_unimported_text = Read_Next_TMX_TU()
-            If the_unimported_text = "Good" Then Num_Good_TUs = Num_Good_TUs + 1
-            If the_unimported_text = "Incomplete TU" Then incomplete_TUs_encountered = True
+        Do Until tu_status = "End of file"
+            tu_status = Read_Next_TMX_TU()
+            If tu_status = "Good" Then Num_Good_TUs = Num_Good_TUs + 1
+            If tu_status = "Incomplete TU" Then incomplete_TUs_encountered = True
             bytes_done = bytes_done + Len(Rcrd_Buffer)
             ' An empty file has no length to measure progress against.
             If lngth > 0 Then File_Open_ProgBar.Value = bytes_done / lngth * 100

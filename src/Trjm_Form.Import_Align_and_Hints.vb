@@ -22,70 +22,70 @@ Partial Public Class Trjm_Form
 
         ' Static, so that when an incomplete unit ends on the next unit's "<TU>" line, the next
         ' call starts that unit from the line already read.
-        Static m_String1 As String = ""
-        Dim m_String2_Label As String = ""
-        Dim m_String3_Label As String = ""
+        Static m_Line As String = ""
+        Dim m_Source_Line As String = ""
+        Dim m_Target_Line As String = ""
         ' Rcrd_Buffer collects every raw line read for this unit, joined without line breaks,
         ' including any lines skipped before the "<TU>".
         Rcrd_Buffer = ""
 
 
-        Do While m_String1.ToUpper <> "<TU>" And m_String1.ToUpper <> "<TRU>" '' The second condition is for truncated TU's
+        Do While m_Line.ToUpper <> "<TU>" And m_Line.ToUpper <> "<TRU>" '' The second condition is for truncated TU's
             ' Reaching the end before any "<TU>" returns without adding a unit.
             If EOF(2) Then
                 Read_Next_TMX_TU = "End of file"
                 Exit Function
             End If
-            m_String1 = LineInput(2)
-            Rcrd_Buffer = Rcrd_Buffer & m_String1
+            m_Line = LineInput(2)
+            Rcrd_Buffer = Rcrd_Buffer & m_Line
         Loop
 
 
 
-        Do While Mid(m_String1, 1, 7).ToUpper <> "<SEG L="
+        Do While Mid(m_Line, 1, 7).ToUpper <> "<SEG L="
             If EOF(2) Then
                 Read_Next_TMX_TU = "End of file"
                 Exit Function
             End If
-            m_String1 = LineInput(2)
-            Rcrd_Buffer = Rcrd_Buffer & m_String1
+            m_Line = LineInput(2)
+            Rcrd_Buffer = Rcrd_Buffer & m_Line
         Loop
 
-        m_String2_Label = m_String1
+        m_Source_Line = m_Line
         ' Clearing the line is required. It still holds the source "<seg l=" line, and keeping it
         ' would end the next loop at once and take the source as the target too.
-        m_String1 = ""
+        m_Line = ""
 
-        Do While Mid(m_String1, 1, 7).ToUpper <> "<SEG L="
+        Do While Mid(m_Line, 1, 7).ToUpper <> "<SEG L="
 
             If EOF(2) Then
                 Read_Next_TMX_TU = "End of file"
                 ' File number 3 must be open for output. The source line is written with an empty
-                ' target because m_String3_Label is still "".
-                WriteLine(3, m_String2_Label & vbTab & m_String3_Label)
+                ' target because m_Target_Line is still "".
+                WriteLine(3, m_Source_Line & vbTab & m_Target_Line)
                 Exit Function
             End If
 
             ' This tests the line read on the previous pass, so a "<TU>" or "</TRU>" seen before a
             ' second segment ends the unit. The source segment is then logged to file 3 with an
             ' empty target, and nothing is added to the memory.
-            If m_String1.ToUpper = "<TU>" Or m_String1.ToUpper = "</TRU>" Then
+            If m_Line.ToUpper = "<TU>" Or m_Line.ToUpper = "</TRU>" Then
                 Read_Next_TMX_TU = "Incomplete TU"
 
-                WriteLine(3, m_String2_Label & vbTab & m_String3_Label)
+                WriteLine(3, m_Source_Line & vbTab & m_Target_Line)
                 Exit Function
             End If
 
-            m_String1 = LineInput(2)
-            Rcrd_Buffer = Rcrd_Buffer & m_String1
+            m_Line = LineInput(2)
+            Rcrd_Buffer = Rcrd_Buffer & m_Line
         Loop
 
-        m_String3_Label = m_String1
+        m_Target_Line = m_Line
         ' Mid from 14 drops the first 13 characters of each segment line, so the text must start
         ' at column 14 on the same line as its tag. Anything after the text on that line is kept.
         ' A 20-character line leaves its last 7 characters.
-        Eng = Mid(m_String2_Label, 14)
-        Arb = Mid(m_String3_Label, 14)
+        Eng = Mid(m_Source_Line, 14)
+        Arb = Mid(m_Target_Line, 14)
 
 
         '' remove parts between curly brackts and delete them. This could be either MS formatting codes or RTL markers
@@ -103,12 +103,12 @@ Partial Public Class Trjm_Form
         Last_Seg_No = Seg_counter
         TM_Has_Been_Changed = True
         Read_Next_TMX_TU = "Good"
-        m_String1 = ""
+        m_Line = ""
 
         '' In case of a truncated TU, skip to the next TU
-        Do While m_String1.ToUpper = "<TU>" Or m_String1.ToUpper = "</TRU>" And Not EOF(2)
-            m_String1 = LineInput(2)
-            Rcrd_Buffer = Rcrd_Buffer & m_String1
+        Do While m_Line.ToUpper = "<TU>" Or m_Line.ToUpper = "</TRU>" And Not EOF(2)
+            m_Line = LineInput(2)
+            Rcrd_Buffer = Rcrd_Buffer & m_Line
         Loop
     End Function
 
@@ -145,13 +145,13 @@ Partial Public Class Trjm_Form
 
         ' FileOpen also fails here when file number 2 is already open. On any failure
         ' TM_Being_Imported is cleared, which callers can test.
-        On Error GoTo Label1 '' In case the file was not accessible ..
+        On Error GoTo CannotOpenFile '' In case the file was not accessible ..
         FileOpen(2, m_file, OpenMode.Input)
 
         Un_say()
         ' Without this exit, a successful open would fall through into the error message.
         Exit Sub
-Label1:
+CannotOpenFile:
         MsgBox("Could not open this TM: (" & m_file & ").  Check that the file exists and that it is not locked by another user or process.")
         TM_Being_Imported = ""
         Un_say()
@@ -173,13 +173,13 @@ Label1:
         Dim Lw_src As Integer
         Dim Trg_file As String
         Dim Lw_trg As Integer
-        Dim mydoc As Microsoft.Office.Interop.Word.Range
+        Dim Doc_Range As Microsoft.Office.Interop.Word.Range
         Dim Aligned_File As String
         Dim NoTbl As Integer
         Dim indx As Integer
         Dim Src(1) As String
         Dim Osstr As String
-        Dim lw As Integer
+        Dim Table_Rows As Integer
         Dim trg(1) As String
 
         m_Sentence = " "
@@ -191,8 +191,8 @@ Label1:
         SrcFile = OpenDialog.FileName
 
         If SrcFile = "" Then Exit Sub
-        ' The name box keeps showing the TM. Active_TM still names the TM file that Save TM writes,
-        ' not the document read, which Save TM would overwrite.
+        ' The name box shows the open TM. Active_TM names the file that Save TM writes, so it is
+        ' not set to this document, which Save TM would overwrite.
         TM_Name.Text = Active_TM
 
         Open_MSWord(SrcFile)
@@ -232,13 +232,13 @@ Label1:
         App.ActiveDocument.Close()
 
         ' The shorter array is padded with Nothing. Trim turns Nothing into "", so the extra rows
-        ' get empty cells. lw is the larger sentence count.
+        ' get empty cells. Table_Rows is one more than the larger sentence count.
         If Lw_trg > Lw_src Then
             ReDim Preserve Src(Lw_trg)
-            lw = Lw_trg
+            Table_Rows = Lw_trg
         Else
             ReDim Preserve trg(Lw_src)
-            lw = Lw_src
+            Table_Rows = Lw_src
         End If
 
         indx = 1
@@ -254,18 +254,18 @@ Label1:
         App.Documents.Add()
         App.ActiveDocument.SaveAs(Aligned_File)
 
-        mydoc = App.ActiveDocument.Range
+        Doc_Range = App.ActiveDocument.Range
 
         ' NoTbl counts tables before Add, so NoTbl + 1 is the new table. In the fresh document
         ' that is Tables(1), which the loop below fills.
         NoTbl = App.ActiveDocument.Tables.Count
-        App.ActiveDocument.Tables.Add(mydoc, lw, 2)
+        App.ActiveDocument.Tables.Add(Doc_Range, Table_Rows, 2)
         App.ActiveDocument.Tables(NoTbl + 1).Borders.Enable = True
 
         ' Pairing is by sentence position only. Row n holds source sentence n and target sentence
         ' n, and the user fixes mismatches in Word.
         indx = 1
-        Do While indx < lw
+        Do While indx < Table_Rows
             App.ActiveDocument.Tables(1).Columns(1).Cells(indx).Range.Text = Trim(Src(indx))
             App.ActiveDocument.Tables(1).Columns(2).Cells(indx).Range.Text = Trim(trg(indx))
             indx = indx + 1
@@ -288,7 +288,7 @@ Label1:
 
         Dim Trg_file As String
         ' Count before the import, used to tell whether anything was added and how many.
-        Dim Last_segment_no As Integer = Last_Seg_No
+        Dim Seg_No_Before_Import As Integer = Last_Seg_No
         Dim indx As Integer
         Dim Osstr As String
         Dim Cell_1_Text As String, Cell_2_Text As String
@@ -298,8 +298,8 @@ Label1:
         Call open_dialog("Open the file containing the aligned translation", True, Last_Document_Path, "*.doc*")
         Trg_file = OpenDialog.FileName
         If Trg_file = "" Then Exit Sub
-        ' The name box keeps showing the TM. Active_TM still names the TM file that Save TM writes,
-        ' not the document read, which Save TM would overwrite.
+        ' The name box shows the open TM. Active_TM names the file that Save TM writes, so it is
+        ' not set to this document, which Save TM would overwrite.
         TM_Name.Text = Active_TM
 
         Open_MSWord(Trg_file)
@@ -326,7 +326,7 @@ Label1:
             indx = indx + 1
         Loop
 
-        If Last_segment_no = Last_Seg_No Then
+        If Seg_No_Before_Import = Last_Seg_No Then
             MsgBox("No TU's could be imported from this file.")
             App.ActiveDocument.Close()
             Exit Sub
@@ -334,7 +334,7 @@ Label1:
 
         ' Str puts a leading space before a positive number. With 120 units before and 135 after,
         ' the message reads " 15 TU's were successfully imported...".
-        MsgBox(Str(Last_Seg_No - Last_segment_no) & " TU's were successfully imported into the current TM.")
+        MsgBox(Str(Last_Seg_No - Seg_No_Before_Import) & " TU's were successfully imported into the current TM.")
 
         Sort_Arrays()
         Go_To_Last_Seg()

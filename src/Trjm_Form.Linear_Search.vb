@@ -5,35 +5,35 @@ Partial Public Class Trjm_Form
     ''' returns it.
     ''' </summary>
     Public Sub seg_clean()
-        Dim Flag1 As Boolean
+        Dim Ends_In_Break_Or_Tab As Boolean
         m_Sentence = Trim(m_Sentence)
         ' An empty string after Trim is not greater than " " and is left unchanged. Trim removes
         ' only spaces, so trailing CR, LF and Tab are stripped in the loop below. For example,
         ' "Hello" followed by CR LF becomes "Hello", and "Hi " followed by CR becomes "Hi ",
         ' keeping the space.
         If m_Sentence > " " Then
-            Flag1 = (Mid(m_Sentence, Len(m_Sentence), 1) = vbCr) Or _
+            Ends_In_Break_Or_Tab = (Mid(m_Sentence, Len(m_Sentence), 1) = vbCr) Or _
             (Mid(m_Sentence, Len(m_Sentence), 1) = vbLf) Or _
             (Mid(m_Sentence, Len(m_Sentence), 1) = vbTab)
-            While Flag1
+            While Ends_In_Break_Or_Tab
                 m_Sentence = Mid(m_Sentence, 1, Len(m_Sentence) - 1)
-                Flag1 = (Mid(m_Sentence, Len(m_Sentence), 1) = vbCr) Or _
+                Ends_In_Break_Or_Tab = (Mid(m_Sentence, Len(m_Sentence), 1) = vbCr) Or _
                 (Mid(m_Sentence, Len(m_Sentence), 1) = vbLf) Or _
                 (Mid(m_Sentence, Len(m_Sentence), 1) = vbTab)
             End While
         End If
     End Sub
     Public Function clean(ByVal Sentence As String)
-        Dim Flag1 As Boolean
+        Dim Ends_In_Break_Or_Tab As Boolean
         ' Sentence is passed ByVal, so the caller's string is untouched.
         Sentence = Trim(Sentence)
         If Sentence > " " Then
-            Flag1 = (Mid(Sentence, Len(Sentence), 1) = vbCr) Or _
+            Ends_In_Break_Or_Tab = (Mid(Sentence, Len(Sentence), 1) = vbCr) Or _
             (Mid(Sentence, Len(Sentence), 1) = vbLf) Or _
             (Mid(Sentence, Len(Sentence), 1) = vbTab)
-            While Flag1
+            While Ends_In_Break_Or_Tab
                 Sentence = Mid(Sentence, 1, Len(Sentence) - 1)
-                Flag1 = (Mid(Sentence, Len(Sentence), 1) = vbCr) Or _
+                Ends_In_Break_Or_Tab = (Mid(Sentence, Len(Sentence), 1) = vbCr) Or _
                 (Mid(Sentence, Len(Sentence), 1) = vbLf) Or _
                 (Mid(Sentence, Len(Sentence), 1) = vbTab)
             End While
@@ -81,11 +81,11 @@ Partial Public Class Trjm_Form
         End If
     End Sub
     Public Sub Search_Optimized()
-        Dim Counter_1 As Integer = 0
+        Dim Hit_Counter As Integer = 0
         Dim Results(1) As Integer
         Dim Percentages(1) As Long
         Search_Result = 0
-        Counter_1 = 0
+        Hit_Counter = 0
         ReDim Results(1)
         ReDim Percentages(1)
         Dim Last_Seg_Display As Integer
@@ -109,13 +109,13 @@ Partial Public Class Trjm_Form
         Do While Seg_counter <> 0
             Search_Result = Sen_Compare(Optimized_TM_Eng(Seg_counter), Src_Sentence)
             If Search_Result > 0 Then
-                Counter_1 = Counter_1 + 1
-                ' Each match grows both arrays to Counter_1 + 1, which always leaves one spare
+                Hit_Counter = Hit_Counter + 1
+                ' Each match grows both arrays to Hit_Counter + 1, which always leaves one spare
                 ' zero slot above the newest entry.
-                ReDim Preserve Results(Counter_1 + 1)
-                ReDim Preserve Percentages(Counter_1 + 1)
-                Results(Counter_1) = Seg_counter
-                Percentages(Counter_1) = Search_Result
+                ReDim Preserve Results(Hit_Counter + 1)
+                ReDim Preserve Percentages(Hit_Counter + 1)
+                Results(Hit_Counter) = Seg_counter
+                Percentages(Hit_Counter) = Search_Result
             End If
             Seg_counter = Seg_counter - 1
         Loop
@@ -132,15 +132,15 @@ Partial Public Class Trjm_Form
         Trns_Form.Reflect_Result_In_Color(Search_Result)
         ' With exactly one match the Closest slots stay zero and the choice buttons stay hidden,
         ' so only the single match is used.
-        If Counter_1 > 1 Then
+        If Hit_Counter > 1 Then
             Trns_Form.Closest_Seg_1 = Results(UBound(Results))
             Trns_Form.Closest_Percentage_1 = Percentages(UBound(Percentages))
             Trns_Form.Closest_Seg_2 = Results(UBound(Results) - 1)
             Trns_Form.Closest_Percentage_2 = Percentages(UBound(Percentages) - 1)
-            If Counter_1 > 2 Then
+            If Hit_Counter > 2 Then
                 Trns_Form.Closest_Seg_3 = Results(UBound(Results) - 2)
                 Trns_Form.Closest_Percentage_3 = Percentages(UBound(Percentages) - 2)
-                If Counter_1 > 3 Then
+                If Hit_Counter > 3 Then
                     Trns_Form.Closest_Seg_4 = Results(UBound(Results) - 3)
                     Trns_Form.Closest_Percentage_4 = Percentages(UBound(Percentages) - 3)
                 End If
@@ -184,12 +184,12 @@ Partial Public Class Trjm_Form
         If Trns_Form.Closest_Percentage_1 > 95 Then
             Exit Sub
         End If
-        Dim Counter_1 As Integer = 0
+        Dim Scored_Counter As Integer = 0
         Dim Results(1) As Integer
         Dim Percentages(1) As Long
         Search_Result = 0
         Dim Real_Counter As Integer
-        Counter_1 = 0
+        Scored_Counter = 0
         ReDim Results(1)
         ReDim Percentages(1)
         Dim Last_Seg_Display As Integer
@@ -213,9 +213,9 @@ Partial Public Class Trjm_Form
         ReDim Preserve Percentages(Seg_counter + 1)
         Do While Seg_counter > 0
             Search_Result = Sen_Compare(Active_TM_Eng(Seg_counter), Src_Sentence)
-            Counter_1 = Counter_1 + 1
-            Results(Counter_1) = Seg_counter
-            Percentages(Counter_1) = Search_Result
+            Scored_Counter = Scored_Counter + 1
+            Results(Scored_Counter) = Seg_counter
+            Percentages(Scored_Counter) = Search_Result
             Seg_counter = Seg_counter - 1
         Loop
         Array.Sort(Percentages, Results)
@@ -225,15 +225,15 @@ Partial Public Class Trjm_Form
             Load_and_Display_TU()
         End If
         Trns_Form.Reflect_Result_In_Color(Search_Result)
-        If Counter_1 > 1 Then
+        If Scored_Counter > 1 Then
             Trns_Form.Closest_Seg_1 = Results(UBound(Results))
             Trns_Form.Closest_Percentage_1 = Percentages(UBound(Percentages))
             Trns_Form.Closest_Seg_2 = Results(UBound(Results) - 1)
             Trns_Form.Closest_Percentage_2 = Percentages(UBound(Percentages) - 1)
-            If Counter_1 > 2 Then
+            If Scored_Counter > 2 Then
                 Trns_Form.Closest_Seg_3 = Results(UBound(Results) - 2)
                 Trns_Form.Closest_Percentage_3 = Percentages(UBound(Percentages) - 2)
-                If Counter_1 > 3 Then
+                If Scored_Counter > 3 Then
                     Trns_Form.Closest_Seg_4 = Results(UBound(Results) - 3)
                     Trns_Form.Closest_Percentage_4 = Percentages(UBound(Percentages) - 3)
                 End If
@@ -271,12 +271,12 @@ Partial Public Class Trjm_Form
         If Trns_Form.Closest_Percentage_1 > 95 Then
             Exit Sub
         End If
-        Dim Counter_1 As Integer = 0
+        Dim Hit_Counter As Integer = 0
         Dim Results(1) As Integer
         Dim Percentages(1) As Long
         Search_Result = 0
         Dim Real_Counter As Integer
-        Counter_1 = 0
+        Hit_Counter = 0
         ReDim Results(1)
         ReDim Percentages(1)
         Dim Last_Seg_Display As Integer
@@ -308,9 +308,9 @@ Partial Public Class Trjm_Form
             Trns_Form.Progress_Bar.PerformStep()
             Search_Result = Sen_Compare(Eng, Src_Sentence)
             If Search_Result > 0 Then
-                Counter_1 = Counter_1 + 1
-                Results(Counter_1) = Seg_counter
-                Percentages(Counter_1) = Search_Result
+                Hit_Counter = Hit_Counter + 1
+                Results(Hit_Counter) = Seg_counter
+                Percentages(Hit_Counter) = Search_Result
             End If
             ' The loop exits at segment 1 instead of calling Previous_Segment, so the scan never
             ' steps below the first segment.
@@ -330,15 +330,15 @@ Partial Public Class Trjm_Form
             Arb = Trim(Active_TM_Arb(Seg_counter))
         End If
         Trns_Form.Reflect_Result_In_Color(Search_Result)
-        If Counter_1 > 1 Then
+        If Hit_Counter > 1 Then
             Trns_Form.Closest_Seg_1 = Results(UBound(Results))
             Trns_Form.Closest_Percentage_1 = Percentages(UBound(Percentages))
             Trns_Form.Closest_Seg_2 = Results(UBound(Results) - 1)
             Trns_Form.Closest_Percentage_2 = Percentages(UBound(Percentages) - 1)
-            If Counter_1 > 2 Then
+            If Hit_Counter > 2 Then
                 Trns_Form.Closest_Seg_3 = Results(UBound(Results) - 2)
                 Trns_Form.Closest_Percentage_3 = Percentages(UBound(Percentages) - 2)
-                If Counter_1 > 3 Then
+                If Hit_Counter > 3 Then
                     Trns_Form.Closest_Seg_4 = Results(UBound(Results) - 3)
                     Trns_Form.Closest_Percentage_4 = Percentages(UBound(Percentages) - 3)
                 End If
@@ -380,12 +380,12 @@ Partial Public Class Trjm_Form
         If Trns_Form.Closest_Percentage_1 > 95 Then
             Exit Sub
         End If
-        Dim Counter_1 As Integer = 0
+        Dim Hit_Counter As Integer = 0
         Dim Results(1) As Integer
         Dim Percentages(1) As Long
         Search_Result = 0
         Dim Real_Counter As Integer
-        Counter_1 = 0
+        Hit_Counter = 0
         ReDim Results(1)
         ReDim Percentages(1)
         Dim Last_Seg_Display As Integer
@@ -410,9 +410,9 @@ Partial Public Class Trjm_Form
         Do While Seg_counter > 0
             Search_Result = Sen_Compare(Eng, Src_Sentence)
             If Search_Result > 0 Then
-                Counter_1 = Counter_1 + 1
-                Results(Counter_1) = Seg_counter
-                Percentages(Counter_1) = Search_Result
+                Hit_Counter = Hit_Counter + 1
+                Results(Hit_Counter) = Seg_counter
+                Percentages(Hit_Counter) = Search_Result
             End If
             If Seg_counter > 1 Then
                 Previous_Segment()
@@ -429,15 +429,15 @@ Partial Public Class Trjm_Form
             Load_and_Display_TU()
         End If
         Trns_Form.Reflect_Result_In_Color(Search_Result)
-        If Counter_1 > 1 Then
+        If Hit_Counter > 1 Then
             Trns_Form.Closest_Seg_1 = Results(UBound(Results))
             Trns_Form.Closest_Percentage_1 = Percentages(UBound(Percentages))
             Trns_Form.Closest_Seg_2 = Results(UBound(Results) - 1)
             Trns_Form.Closest_Percentage_2 = Percentages(UBound(Percentages) - 1)
-            If Counter_1 > 2 Then
+            If Hit_Counter > 2 Then
                 Trns_Form.Closest_Seg_3 = Results(UBound(Results) - 2)
                 Trns_Form.Closest_Percentage_3 = Percentages(UBound(Percentages) - 2)
-                If Counter_1 > 3 Then
+                If Hit_Counter > 3 Then
                     Trns_Form.Closest_Seg_4 = Results(UBound(Results) - 3)
                     Trns_Form.Closest_Percentage_4 = Percentages(UBound(Percentages) - 3)
                 End If

@@ -41,22 +41,22 @@ Partial Public Class Trjm_Form
     Function Insert_spaces_between_characeters(ByVal m_String As String)
 
         Dim m As Integer
-        Dim m_tmp As String = ""
+        Dim m_Spaced_String As String = ""
 
         m = 0
         While m < Len(m_String)
 
-            m_tmp = m_tmp & m_String.Substring(m, 1) & " "
+            m_Spaced_String = m_Spaced_String & m_String.Substring(m, 1) & " "
             m += 1
         End While
 
-        Return (m_tmp)
+        Return (m_Spaced_String)
 
     End Function
     Sub Read_INI_File()
 
-        Dim tmp_line As String
-        Dim tmp As String = ""
+        Dim INI_Line As String
+        Dim INI_Value As String = ""
         Dim INI_Is_Valid As Boolean = False
         ' The relative name resolves against the current working directory, not the program
         ' folder.
@@ -67,15 +67,15 @@ Partial Public Class Trjm_Form
 
 
             If Not EOF(1) Then
-                tmp_line = LineInput(1)
+                INI_Line = LineInput(1)
                 ' WriteLine stores strings in double quotes, so they are stripped before the value
                 ' is compared.
-                tmp = tmp_line.Trim({""""c})
-                If Trim(tmp = "") Then
+                INI_Value = INI_Line.Trim({""""c})
+                If Trim(INI_Value = "") Then
                     Dont_Show_Info_Waiver_Form = True
 
                 Else
-                    If Trim(tmp = "True") Then
+                    If Trim(INI_Value = "True") Then
                         Dont_Show_Info_Waiver_Form = True
 
                     Else
@@ -91,15 +91,15 @@ Partial Public Class Trjm_Form
 
 
             If Not EOF(1) Then
-                tmp_line = LineInput(1)
+                INI_Line = LineInput(1)
                 ' Settings are read by position, one per line. A missing line leaves that field
                 ' unchanged, except the two languages, which fall back to "en" and "fr".
-                tmp = tmp_line.Trim({""""c})
-                If Trim(tmp = "") Then
+                INI_Value = INI_Line.Trim({""""c})
+                If Trim(INI_Value = "") Then
                     Dont_Show_Machine_Translation_Warning_Form = True
 
                 Else
-                    If Trim(tmp = "True") Then
+                    If Trim(INI_Value = "True") Then
                         Dont_Show_Machine_Translation_Warning_Form = True
 
                     Else
@@ -115,14 +115,14 @@ Partial Public Class Trjm_Form
             ' The first two flags never mark the file valid. Only a non-empty value from this line
             ' on does, so a file holding just the two flags is rewritten with defaults.
             If Not EOF(1) Then
-                tmp_line = LineInput(1)
-                tmp = tmp_line.Trim({""""c})
-                If Trim(tmp = "") Then
+                INI_Line = LineInput(1)
+                INI_Value = INI_Line.Trim({""""c})
+                If Trim(INI_Value = "") Then
                     Segmentation_String_in_INI = ""
                 Else
                     ' Spaces are removed and then put back one per character, so ". ;!" is stored
                     ' as ".;!" and becomes ". ; ! " before the mandatory elements are appended.
-                    Segmentation_String_in_INI = tmp.Replace(" ", "")
+                    Segmentation_String_in_INI = INI_Value.Replace(" ", "")
                     INI_Is_Valid = True
                 End If
 
@@ -131,144 +131,144 @@ Partial Public Class Trjm_Form
 
 
             If Not EOF(1) Then
-                tmp_line = LineInput(1)
-                tmp = tmp_line.Trim({""""c})
-                If Trim(tmp = "") Then
+                INI_Line = LineInput(1)
+                INI_Value = INI_Line.Trim({""""c})
+                If Trim(INI_Value = "") Then
                     Source_Segment_Display_Font_Name = "Arial"
 
                 Else
-                    Source_Segment_Display_Font_Name = tmp
+                    Source_Segment_Display_Font_Name = INI_Value
                     INI_Is_Valid = True
                 End If
             End If
 
 
             If Not EOF(1) Then
-                tmp_line = LineInput(1)
-                tmp = tmp_line.Trim({""""c})
+                INI_Line = LineInput(1)
+                INI_Value = INI_Line.Trim({""""c})
                 ' Val gives 0 for text that is not a number, and a size of 0 falls back to 13. A
                 ' value like "14" gives 14.
-                If Val(tmp) = 0 Then
+                If Val(INI_Value) = 0 Then
                     Source_Segment_Display_Font_Size = 13
 
                 Else
-                    Source_Segment_Display_Font_Size = Val(tmp)
+                    Source_Segment_Display_Font_Size = Val(INI_Value)
                     INI_Is_Valid = True
                 End If
             End If
 
             If Not EOF(1) Then
-                tmp_line = LineInput(1)
-                tmp = tmp_line.Trim({""""c})
-                If Trim(tmp = "") Then
+                INI_Line = LineInput(1)
+                INI_Value = INI_Line.Trim({""""c})
+                If Trim(INI_Value = "") Then
                     Target_Segment_Display_Font_Name = "Arial"
 
                 Else
-                    Target_Segment_Display_Font_Name = tmp
+                    Target_Segment_Display_Font_Name = INI_Value
                     INI_Is_Valid = True
                 End If
             End If
 
 
             If Not EOF(1) Then
-                tmp_line = LineInput(1)
-                tmp = tmp_line.Trim({""""c})
-                If Val(tmp) = 0 Then
+                INI_Line = LineInput(1)
+                INI_Value = INI_Line.Trim({""""c})
+                If Val(INI_Value) = 0 Then
                     Target_Segment_Display_Font_Size = 13
 
                 Else
-                    Target_Segment_Display_Font_Size = Val(tmp)
+                    Target_Segment_Display_Font_Size = Val(INI_Value)
                     INI_Is_Valid = True
                 End If
             End If
 
 
             If Not EOF(1) Then
-                tmp_line = LineInput(1)
-                tmp = tmp_line.Trim({""""c})
-                If Trim(tmp = "") Then
+                INI_Line = LineInput(1)
+                INI_Value = INI_Line.Trim({""""c})
+                If Trim(INI_Value = "") Then
                     Old_Src_Box_Font_Name = "Arial"
 
                 Else
-                    Old_Src_Box_Font_Name = tmp
+                    Old_Src_Box_Font_Name = INI_Value
                     INI_Is_Valid = True
                 End If
             End If
 
 
             If Not EOF(1) Then
-                tmp_line = LineInput(1)
-                tmp = tmp_line.Trim({""""c})
-                If Val(tmp) = 0 Then
+                INI_Line = LineInput(1)
+                INI_Value = INI_Line.Trim({""""c})
+                If Val(INI_Value) = 0 Then
                     Old_Src_Box_Font_Size = 13
 
                 Else
-                    Old_Src_Box_Font_Size = Val(tmp)
+                    Old_Src_Box_Font_Size = Val(INI_Value)
                     INI_Is_Valid = True
                 End If
             End If
 
 
             If Not EOF(1) Then
-                tmp_line = LineInput(1)
-                tmp = tmp_line.Trim({""""c})
-                If Trim(tmp = "") Then
+                INI_Line = LineInput(1)
+                INI_Value = INI_Line.Trim({""""c})
+                If Trim(INI_Value = "") Then
                     Last_TM_Directory_Name = "Desktop"
 
                 Else
-                    Last_TM_Directory_Name = tmp
+                    Last_TM_Directory_Name = INI_Value
                     INI_Is_Valid = True
                 End If
             End If
 
             If Not EOF(1) Then
-                tmp_line = LineInput(1)
-                tmp = tmp_line.Trim({""""c})
-                If Trim(tmp = "") Then
+                INI_Line = LineInput(1)
+                INI_Value = INI_Line.Trim({""""c})
+                If Trim(INI_Value = "") Then
                     Last_Glossary_Directory_Name = "Desktop"
 
                 Else
-                    Last_Glossary_Directory_Name = tmp
+                    Last_Glossary_Directory_Name = INI_Value
                     INI_Is_Valid = True
                 End If
             End If
          
 
             If Not EOF(1) Then
-                tmp_line = LineInput(1)
-                tmp = tmp_line.Trim({""""c})
-                If Trim(tmp = "") Then
+                INI_Line = LineInput(1)
+                INI_Value = INI_Line.Trim({""""c})
+                If Trim(INI_Value = "") Then
                     ' A single space, not an empty string, so the written default reads back as a
                     ' non-empty value.
                     Last_Document_Path = " "
 
                 Else
-                    Last_Document_Path = tmp
+                    Last_Document_Path = INI_Value
                     INI_Is_Valid = True
                 End If
             End If
 
 
             If Not EOF(1) Then
-                tmp_line = LineInput(1)
-                tmp = tmp_line.Trim({""""c})
-                If Trim(tmp = "") Then
+                INI_Line = LineInput(1)
+                INI_Value = INI_Line.Trim({""""c})
+                If Trim(INI_Value = "") Then
                     Search_Type = "Binary"
 
                 Else
-                    Search_Type = tmp
+                    Search_Type = INI_Value
                     INI_Is_Valid = True
                 End If
             End If
 
             If Not EOF(1) Then
-                tmp_line = LineInput(1)
-                tmp = tmp_line.Trim({""""c})
-                If Trim(tmp = "") Then
+                INI_Line = LineInput(1)
+                INI_Value = INI_Line.Trim({""""c})
+                If Trim(INI_Value = "") Then
                     Source_Language = "en"
                 Else
 
-                    Source_Language = tmp
+                    Source_Language = INI_Value
                     INI_Is_Valid = True
                 End If
             Else
@@ -279,13 +279,13 @@ Partial Public Class Trjm_Form
             End If
 
             If Not EOF(1) Then
-                tmp_line = LineInput(1)
-                tmp = tmp_line.Trim({""""c})
-                If Trim(tmp = "") Then
+                INI_Line = LineInput(1)
+                INI_Value = INI_Line.Trim({""""c})
+                If Trim(INI_Value = "") Then
                     Target_Language = "fr"
                 Else
 
-                    Target_Language = tmp
+                    Target_Language = INI_Value
                     INI_Is_Valid = True
                 End If
             Else

@@ -99,7 +99,7 @@ Partial Public Class Trjm_Form
             say("Openening Source TM .. please wait.")
             ' Any error while opening or reading clears the TM name, so the form does not show a
             ' file that failed to load.
-            On Error GoTo L0
+            On Error GoTo CannotOpenTM
             FileOpen(1, Active_TM, OpenMode.Input)
             Read_Chosen_TM_from_Disk_File()
         Else
@@ -109,7 +109,7 @@ Partial Public Class Trjm_Form
 
         Un_say()
         Exit Sub
-L0:
+CannotOpenTM:
         MsgBox("Could not open this TM: (" & Active_TM & _
                ")." & "  Check that the file exists and that it is " & _
                "not locked by another user or process.")
@@ -161,14 +161,14 @@ L0:
     ''' comparison is with the previous pair.
     ''' </summary>
     Public Function Load_Next_Seg() As Boolean
-        Dim Tmp_Eng As String = Active_TM_Eng(Seg_counter)
-        Dim Tmp_Arb As String = Active_TM_Arb(Seg_counter)
+        Dim Previous_Eng As String = Active_TM_Eng(Seg_counter)
+        Dim Previous_Arb As String = Active_TM_Arb(Seg_counter)
         Rcrd_Buffer = ""
         Do While (Trim(Rcrd_Buffer) = "" Or Len(Rcrd_Buffer) < 3) And _
             Not EOF(1)
             Rcrd_Buffer = LineInput(1)
         Loop
-        If Trim(Rcrd_Buffer) = "" Or Len(Rcrd_Buffer) < 3 Then GoTo L1
+        If Trim(Rcrd_Buffer) = "" Or Len(Rcrd_Buffer) < 3 Then GoTo Bad_Seg
 
         If TM_Direction = "Original_Direction" Then
             Eng_start = 1
@@ -176,7 +176,7 @@ L0:
             ' A result below 2 means there is no tab (0) or the tab is the first character (1), so
             ' the line has no text before the tab and is rejected. For "ab" & vbTab & "cd" the tab
             ' is at 3, giving "ab" and "cd".
-            If Eng_end < 2 Then GoTo L1
+            If Eng_end < 2 Then GoTo Bad_Seg
             Eng = Mid(Rcrd_Buffer, Eng_start, Eng_end - Eng_start)
             Arb_start = Eng_end + 1
             Arb = Mid(Rcrd_Buffer, Arb_start)
@@ -186,21 +186,21 @@ L0:
             ' stay in the second field.
             Arb_start = 1
             Arb_end = InStr(CInt(Arb_start), Rcrd_Buffer, vbTab)
-            If Arb_end < 2 Then GoTo L1
+            If Arb_end < 2 Then GoTo Bad_Seg
             Arb = Mid(Rcrd_Buffer, _
                        Arb_start, Arb_end - Arb_start)
             Eng_start = Arb_end + 1
             Eng = Mid(Rcrd_Buffer, Eng_start)
         End If
 
-        If Trim(Eng) = Trim(Tmp_Eng) And _
-            Trim(Arb) = Trim(Tmp_Arb) Then
+        If Trim(Eng) = Trim(Previous_Eng) And _
+            Trim(Arb) = Trim(Previous_Arb) Then
             TM_Has_Been_Changed = True
             Exit Function
         End If
 
         If Trim(Eng) = "" Or Trim(Arb) = "" Then
-            GoTo L1
+            GoTo Bad_Seg
         End If
         Seg_counter = Seg_counter + 1
         ' The arrays are used from index 1 and index 0 is left empty, so Seg_counter is both the
@@ -212,7 +212,7 @@ L0:
         Load_and_Display_TU()
         Return True
 
-L1:
+Bad_Seg:
         Rcrd_Buffer = " "
         Eng = " "
         Arb = " "
@@ -226,12 +226,12 @@ L1:
             Not EOF(1)
             Rcrd_Buffer = LineInput(1)
         Loop
-        If Trim(Rcrd_Buffer) = "" Or Len(Rcrd_Buffer) < 3 Then GoTo L2
+        If Trim(Rcrd_Buffer) = "" Or Len(Rcrd_Buffer) < 3 Then GoTo Bad_Seg
 
         If TM_Direction = "Original_Direction" Then
             Eng_start = 1
             Eng_end = InStr(CInt(Eng_start), Rcrd_Buffer, vbTab)
-            If Eng_end < 2 Then GoTo L2
+            If Eng_end < 2 Then GoTo Bad_Seg
             Eng = Mid(Rcrd_Buffer, Eng_start, Eng_end - Eng_start)
             Arb_start = Eng_end + 1
             Arb = Mid(Rcrd_Buffer, Arb_start)
@@ -239,7 +239,7 @@ L1:
         Else
             Arb_start = 1
             Arb_end = InStr(CInt(Arb_start), Rcrd_Buffer, vbTab)
-            If Arb_end < 2 Then GoTo L2
+            If Arb_end < 2 Then GoTo Bad_Seg
             Arb = Mid(Rcrd_Buffer, _
                        Arb_start, Arb_end - Arb_start)
             Eng_start = Arb_end + 1
@@ -247,7 +247,7 @@ L1:
         End If
 
         If Trim(Eng) = "" Or Trim(Arb) = "" Then
-            GoTo L2
+            GoTo Bad_Seg
         End If
         Seg_counter = Seg_counter + 1
         ReDim Preserve Active_TM_Eng(Seg_counter)
@@ -257,7 +257,7 @@ L1:
         Load_and_Display_TU()
         Return True
 
-L2:
+Bad_Seg:
         Rcrd_Buffer = " "
         Eng = " "
         Arb = " "
@@ -265,22 +265,22 @@ L2:
     End Function
 
     Public Sub Remove_Identical_TUs()
-        Dim temp_eng As String
-        Dim temp_arb As String
+        Dim Previous_Eng As String
+        Dim Previous_Arb As String
 
         Sort_Arrays()
         Seg_counter = 1
         Load_and_Display_TU()
-        temp_eng = Eng
-        temp_arb = Arb
+        Previous_Eng = Eng
+        Previous_Arb = Arb
 
         While Seg_counter < Last_Seg_No
-            temp_eng = Eng
-            temp_arb = Arb
+            Previous_Eng = Eng
+            Previous_Arb = Arb
             Seg_counter = Seg_counter + 1
             Load_and_Display_TU()
-            If Trim(Eng) = Trim(temp_eng) And _
-               Trim(Arb) = Trim(temp_arb) Then
+            If Trim(Eng) = Trim(Previous_Eng) And _
+               Trim(Arb) = Trim(Previous_Arb) Then
             End If
         End While
     End Sub
@@ -472,7 +472,7 @@ L2:
     End Sub
 
     Public Sub Check_For_Screen_Changes()
-        Dim Change As MsgBoxResult
+        Dim Save_As_New_Answer As MsgBoxResult
         ' The boxes are compared with the pair last loaded into Eng and Arb.
         If Eng <> Trim(Eng_Seg.Text) Or _
                 Arb <> Trim(Arb_Seg.Text) Then
@@ -492,11 +492,11 @@ L2:
                 Exit Sub
             End If
 
-            Change = MsgBox("Save as a new Translation Unit?", _
+            Save_As_New_Answer = MsgBox("Save as a new Translation Unit?", _
                     MsgBoxStyle.YesNo, "This Translation Unit has been changed!")
 
             ' No overwrites the current pair. Yes appends the text as a new pair.
-            If Change = MsgBoxResult.No Then
+            If Save_As_New_Answer = MsgBoxResult.No Then
                 Update_Segments_From_Main_Screen()
             Else
                 Add_New_TU_From_Main_Screen()
@@ -527,7 +527,7 @@ L2:
     End Sub
 
     Public Sub Close_Applications()
-        On Error GoTo L0
+        On Error GoTo CannotClose
         ' A non-empty Application_used marks a Word session opened by this program. Only that
         ' session is saved and quit.
         If Application_used > "" Then
@@ -541,7 +541,7 @@ L2:
             Application_used = ""
         End If
         Exit Sub
-L0:
+CannotClose:
         ' Any error clears the mark, so closing is not tried again.
         Application_used = ""
     End Sub
@@ -552,7 +552,7 @@ L0:
     ''' opened.
     ''' </summary>
     Public Function Open_MSWord(ByVal File_Spec As String) As String
-        On Error GoTo L0
+        On Error GoTo CannotOpen
         If App Is Nothing Then
             App = New Word.Application
         End If
@@ -560,7 +560,7 @@ L0:
         Application_used = "MSWord"
         App.Documents.Open(File_Spec)
         Return App.ActiveDocument.FullName
-L0:
+CannotOpen:
         Return ""
     End Function
 

@@ -277,11 +277,11 @@ Partial Public Class Trns_Form
     ''' be kept in step. Enter and Escape are marked handled and their key press suppressed, so the
     ''' boxes do not also act on them; PageUp and PageDown re-activate this form after moving.
     ''' </summary>
-    Private Sub keypressed(ByVal o As Object, ByVal e As KeyEventArgs) Handles Me.KeyDown
+    Private Sub keypressed(ByVal sender As Object, ByVal e As KeyEventArgs) Handles Me.KeyDown
         Select Case e.KeyCode
             Case Keys.Enter
                 e.SuppressKeyPress = True
-                Accept_Btn_Click2(False)
+                Accept_Translation(False)
 
             Case Keys.PageDown
                 Skip_Sentence()
@@ -295,11 +295,11 @@ Partial Public Class Trns_Form
         End Select
     End Sub
 
-    Private Sub keypressed_in_Source_Box(ByVal o As Object, ByVal e As KeyEventArgs) Handles Source_Box.KeyDown
+    Private Sub keypressed_in_Source_Box(ByVal sender As Object, ByVal e As KeyEventArgs) Handles Source_Box.KeyDown
         Select Case e.KeyCode
             Case Keys.Enter
                 e.SuppressKeyPress = True
-                Accept_Btn_Click2(False)
+                Accept_Translation(False)
             Case Keys.PageDown
                 Skip_Sentence()
                 Activate()
@@ -312,11 +312,11 @@ Partial Public Class Trns_Form
         End Select
     End Sub
 
-    Private Sub keypressed_in_Target_Box(ByVal o As Object, ByVal e As KeyEventArgs) Handles Target_Box.KeyDown
+    Private Sub keypressed_in_Target_Box(ByVal sender As Object, ByVal e As KeyEventArgs) Handles Target_Box.KeyDown
         Select Case e.KeyCode
             Case Keys.Enter
                 e.SuppressKeyPress = True
-                Accept_Btn_Click2(False)
+                Accept_Translation(False)
 
             Case Keys.PageDown
                 Skip_Sentence()
@@ -331,12 +331,12 @@ Partial Public Class Trns_Form
 
     End Sub
 
-    Private Sub keypressed_in_Old_Source_Box(ByVal o As Object, ByVal e As KeyEventArgs) Handles Old_Source_Box.KeyDown
+    Private Sub keypressed_in_Old_Source_Box(ByVal sender As Object, ByVal e As KeyEventArgs) Handles Old_Source_Box.KeyDown
 
         Select Case e.KeyCode
             Case Keys.Enter
                 e.SuppressKeyPress = True
-                Accept_Btn_Click2(False)
+                Accept_Translation(False)
             Case Keys.PageDown
                 Skip_Sentence()
                 Activate()
@@ -358,11 +358,11 @@ Partial Public Class Trns_Form
 
         Freeze_Current_Sentences_on_Deactivation_and_Activation = True
 
-        Dim FontSource As New System.Windows.Forms.FontDialog()
+        Dim Font_Dialog As New System.Windows.Forms.FontDialog()
 
-        If FontSource.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
+        If Font_Dialog.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
 
-            Source_Box.Font = FontSource.Font
+            Source_Box.Font = Font_Dialog.Font
 
         End If
         Freeze_Current_Sentences_on_Deactivation_and_Activation = False
@@ -372,11 +372,11 @@ Partial Public Class Trns_Form
 
         Freeze_Current_Sentences_on_Deactivation_and_Activation = True
 
-        Dim FontSource As New System.Windows.Forms.FontDialog()
+        Dim Font_Dialog As New System.Windows.Forms.FontDialog()
 
-        If FontSource.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
+        If Font_Dialog.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
 
-            Target_Box.Font = FontSource.Font
+            Target_Box.Font = Font_Dialog.Font
 
         End If
         Freeze_Current_Sentences_on_Deactivation_and_Activation = False
@@ -684,11 +684,11 @@ Partial Public Class Trns_Form
 
         Freeze_Current_Sentences_on_Deactivation_and_Activation = True
 
-        Dim FontSource As New System.Windows.Forms.FontDialog()
+        Dim Font_Dialog As New System.Windows.Forms.FontDialog()
 
-        If FontSource.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
+        If Font_Dialog.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
 
-            Old_Source_Box.Font = FontSource.Font
+            Old_Source_Box.Font = Font_Dialog.Font
 
         End If
         Freeze_Current_Sentences_on_Deactivation_and_Activation = False
@@ -873,7 +873,7 @@ Partial Public Class Trns_Form
             If Is_Current_Sentence_New() Then
                 If Not Machine_Translate_Source_Box(Show_Warning) Then Exit Do
                 Show_Warning = False
-                Accept_Btn_Click2(False)
+                Accept_Translation(False)
             Else
                 Skip_Sentence()
             End If

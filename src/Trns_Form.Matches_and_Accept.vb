@@ -337,7 +337,7 @@ Error_Before_Top:
 
     End Sub
 
-    Public Sub Select_Translated_Sentnece()
+    Public Sub Select_Translated_Sentence()
         Dim m_Selection As Word.Range
         Dim m_String As String
 
@@ -412,14 +412,14 @@ Error_Before_Top:
     End Sub
 
     Private Sub Accept_Btn_Click(sender As Object, e As EventArgs) Handles Accept_Btn.Click
-        Accept_Btn_Click2(Force_Updating_of_TM:=False)
+        Accept_Translation(Force_Updating_of_TM:=False)
     End Sub
 
     Private Sub Accept_and_Update_Btn_Click(sender As Object, e As EventArgs) Handles Accept_and_Update_Btn.Click
-        Accept_Btn_Click2(Force_Updating_of_TM:=True)
+        Accept_Translation(Force_Updating_of_TM:=True)
     End Sub
 
-    Private Sub Accept_Btn_Click2(ByVal Force_Updating_of_TM As Boolean)
+    Private Sub Accept_Translation(ByVal Force_Updating_of_TM As Boolean)
         ' Prepare for changes brought about by the translator into the Translation Form:
         ' 1. If the user has translated the current sentence, reflect this change into the database and the 
         '    source document:

@@ -344,7 +344,7 @@ Partial Public Class Trns_Form
     Public Sub Remove_Hidden_Text()
         Dim myRange As Word.Range
         Dim myShape As Word.Shape
-        Dim sr As Word.Range
+        Dim Shape_Text_Range As Word.Range
 
         For Each myRange In Trjm_Form.App.ActiveDocument.StoryRanges
             With myRange.Find
@@ -362,8 +362,8 @@ Partial Public Class Trns_Form
                 For Each myShape In myRange.ShapeRange
                     ' A shape without text, such as a picture, has no text range to read.
                     If myShape.TextFrame.HasText Then
-                        sr = myShape.TextFrame.TextRange
-                        With sr.Find
+                        Shape_Text_Range = myShape.TextFrame.TextRange
+                        With Shape_Text_Range.Find
                             .ClearFormatting()
                             .Text = ""
                             .Font.Hidden = True
