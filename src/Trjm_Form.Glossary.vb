@@ -276,8 +276,8 @@ Bad_Seg:
         ' never is.
         Do While glossary_row < Active_Glossary_Eng.Length - 1
             glossary_row = glossary_row + 1
-            Active_Glossary_Current_Eng = LTrim(Trim(Active_Glossary_Eng(glossary_row)))
-            Active_Glossary_Current_Arb = LTrim(Trim(Active_Glossary_Arb(glossary_row)))
+            Active_Glossary_Current_Eng = Trim(Active_Glossary_Eng(glossary_row))
+            Active_Glossary_Current_Arb = Trim(Active_Glossary_Arb(glossary_row))
             If Active_Glossary_Current_Eng > " " And Active_Glossary_Current_Arb > " " Then
                 'Remove stray spaces and other rubbish
                 Active_Glossary_Current_Eng = Replace(Active_Glossary_Current_Eng, vbCr, " ")
@@ -393,7 +393,7 @@ read_error:
                 ' Str puts a leading space before positive numbers, hence the Trim. The last
                 ' five characters "1.txt" are replaced, so if _1 exists the next name tried is
                 ' _2.txt.
-                save_file = save_file.Substring(0, Len(save_file) - 5) & LTrim(Trim(Str(suffix_no))) & ".txt"
+                save_file = save_file.Substring(0, Len(save_file) - 5) & Trim(Str(suffix_no)) & ".txt"
             End While
         End If
         FileOpen(3, save_file, OpenMode.Append)

@@ -201,7 +201,7 @@ CannotOpenFile:
         ' indexes match the table row numbers.
         indx = 1
         Do While indx <= App.ActiveDocument.Sentences.Count
-            Osstr = LTrim(Trim(m_Sentence))
+            Osstr = Trim(m_Sentence)
             m_Sentence = App.ActiveDocument.Sentences(indx).Text
             seg_clean()
             '' Keep all segments (even if they are empty).
@@ -220,7 +220,7 @@ CannotOpenFile:
 
         indx = 1
         Do While indx <= App.ActiveDocument.Sentences.Count
-            Osstr = LTrim(Trim(m_Sentence))
+            Osstr = Trim(m_Sentence)
             m_Sentence = App.ActiveDocument.Sentences(indx).Text
             seg_clean()
             '' Keep all segments (even if they are empty).

@@ -71,11 +71,11 @@ Partial Public Class Trjm_Form
                 ' WriteLine stores strings in double quotes, so they are stripped before the value
                 ' is compared.
                 INI_Value = INI_Line.Trim({""""c})
-                If Trim(INI_Value = "") Then
+                If INI_Value = "" Then
                     Dont_Show_Info_Waiver_Form = True
 
                 Else
-                    If Trim(INI_Value = "True") Then
+                    If INI_Value = "True" Then
                         Dont_Show_Info_Waiver_Form = True
 
                     Else
@@ -95,11 +95,11 @@ Partial Public Class Trjm_Form
                 ' Settings are read by position, one per line. A missing line leaves that field
                 ' unchanged, except the two languages, which fall back to "en" and "fr".
                 INI_Value = INI_Line.Trim({""""c})
-                If Trim(INI_Value = "") Then
+                If INI_Value = "" Then
                     Dont_Show_Machine_Translation_Warning_Form = True
 
                 Else
-                    If Trim(INI_Value = "True") Then
+                    If INI_Value = "True" Then
                         Dont_Show_Machine_Translation_Warning_Form = True
 
                     Else
@@ -117,7 +117,7 @@ Partial Public Class Trjm_Form
             If Not EOF(1) Then
                 INI_Line = LineInput(1)
                 INI_Value = INI_Line.Trim({""""c})
-                If Trim(INI_Value = "") Then
+                If INI_Value = "" Then
                     Segmentation_String_in_INI = ""
                 Else
                     ' Spaces are removed and then put back one per character, so ". ;!" is stored
@@ -133,7 +133,7 @@ Partial Public Class Trjm_Form
             If Not EOF(1) Then
                 INI_Line = LineInput(1)
                 INI_Value = INI_Line.Trim({""""c})
-                If Trim(INI_Value = "") Then
+                If INI_Value = "" Then
                     Source_Segment_Display_Font_Name = "Arial"
 
                 Else
@@ -160,7 +160,7 @@ Partial Public Class Trjm_Form
             If Not EOF(1) Then
                 INI_Line = LineInput(1)
                 INI_Value = INI_Line.Trim({""""c})
-                If Trim(INI_Value = "") Then
+                If INI_Value = "" Then
                     Target_Segment_Display_Font_Name = "Arial"
 
                 Else
@@ -186,7 +186,7 @@ Partial Public Class Trjm_Form
             If Not EOF(1) Then
                 INI_Line = LineInput(1)
                 INI_Value = INI_Line.Trim({""""c})
-                If Trim(INI_Value = "") Then
+                If INI_Value = "" Then
                     Old_Src_Box_Font_Name = "Arial"
 
                 Else
@@ -212,7 +212,7 @@ Partial Public Class Trjm_Form
             If Not EOF(1) Then
                 INI_Line = LineInput(1)
                 INI_Value = INI_Line.Trim({""""c})
-                If Trim(INI_Value = "") Then
+                If INI_Value = "" Then
                     Last_TM_Directory_Name = "Desktop"
 
                 Else
@@ -224,7 +224,7 @@ Partial Public Class Trjm_Form
             If Not EOF(1) Then
                 INI_Line = LineInput(1)
                 INI_Value = INI_Line.Trim({""""c})
-                If Trim(INI_Value = "") Then
+                If INI_Value = "" Then
                     Last_Glossary_Directory_Name = "Desktop"
 
                 Else
@@ -237,7 +237,7 @@ Partial Public Class Trjm_Form
             If Not EOF(1) Then
                 INI_Line = LineInput(1)
                 INI_Value = INI_Line.Trim({""""c})
-                If Trim(INI_Value = "") Then
+                If INI_Value = "" Then
                     ' A single space, not an empty string, so the written default reads back as a
                     ' non-empty value.
                     Last_Document_Path = " "
@@ -252,7 +252,7 @@ Partial Public Class Trjm_Form
             If Not EOF(1) Then
                 INI_Line = LineInput(1)
                 INI_Value = INI_Line.Trim({""""c})
-                If Trim(INI_Value = "") Then
+                If INI_Value = "" Then
                     Search_Type = "Binary"
 
                 Else
@@ -264,7 +264,7 @@ Partial Public Class Trjm_Form
             If Not EOF(1) Then
                 INI_Line = LineInput(1)
                 INI_Value = INI_Line.Trim({""""c})
-                If Trim(INI_Value = "") Then
+                If INI_Value = "" Then
                     Source_Language = "en"
                 Else
 
@@ -281,7 +281,7 @@ Partial Public Class Trjm_Form
             If Not EOF(1) Then
                 INI_Line = LineInput(1)
                 INI_Value = INI_Line.Trim({""""c})
-                If Trim(INI_Value = "") Then
+                If INI_Value = "" Then
                     Target_Language = "fr"
                 Else
 

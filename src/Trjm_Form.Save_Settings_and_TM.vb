@@ -222,7 +222,7 @@ Partial Public Class Trjm_Form
         If Answer > "" Then Arb = Answer
     End Sub
 
-    Sub change_font(ByVal m_control As System.windows.Forms.Control, ByVal m_font_name As String, ByVal m_font_size As Integer)
+    Sub change_font(ByVal m_control As System.Windows.Forms.Control, ByVal m_font_name As String, ByVal m_font_size As Integer)
         ' The size is taken in points. A size of 0 makes the Font constructor throw.
         m_control.Font = New System.Drawing.Font(m_font_name, m_font_size)
     End Sub
@@ -398,8 +398,8 @@ Partial Public Class Trjm_Form
             line = line + 1
             ' This loop reuses the form fields Eng and Arb; the pair on screen is put back in them
             ' afterwards.
-            Eng = LTrim(Trim(Active_TM_Eng(line)))
-            Arb = LTrim(Trim(Active_TM_Arb(line)))
+            Eng = Trim(Active_TM_Eng(line))
+            Arb = Trim(Active_TM_Arb(line))
             ' The string comparison skips pairs where either side is empty or a single space, so
             ' only complete pairs are saved.
             If Eng > " " And Arb > " " Then
@@ -471,8 +471,8 @@ CannotSave:
         line = 0
         While line < Active_TM_Eng.Length - 1
             line = line + 1
-            Eng = LTrim(Trim(Active_TM_Eng(line)))
-            Arb = LTrim(Trim(Active_TM_Arb(line)))
+            Eng = Trim(Active_TM_Eng(line))
+            Arb = Trim(Active_TM_Arb(line))
             If Eng > " " And Arb > " " Then
                 Eng = Replace(Eng, vbCr, " ")
                 Eng = Replace(Eng, vbLf, " ")

@@ -99,7 +99,7 @@ Partial Public Class Trns_Form
         ' text is an already marked pair.
         If InStr(m_Range.Text, "{{") Or _
            InStr(m_Range.Text, "}}") Then
-            ' yes, the next sentence is a new one that requires translation
+            ' No, the next sentence is an already marked pair
             Return False
         Else
             Return True

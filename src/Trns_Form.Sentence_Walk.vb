@@ -195,20 +195,10 @@ Quit_Trns_Form_Activated:
         'Display Source and Target Sentences according to previosly determined Text Direction attribute
         Me.Source_Box.SelectAll()
         Me.Source_Box.SelectionAlignment = Source_Box_Text_Direction
-        Me.Source_Box.Text.Replace(" ", " ")
-        Me.Source_Box.Text.Replace(".", ".")
-        Me.Source_Box.Text.Replace(":", ":")
-        Me.Source_Box.Text.Replace(",", ",")
-        Me.Source_Box.Text.Replace("،", "،")
         Me.Source_Box.DeselectAll()
 
         Me.Target_Box.SelectAll()
         Me.Target_Box.SelectionAlignment = Target_Box_Text_Direction
-        Me.Target_Box.Text.Replace(" ", " ")
-        Me.Target_Box.Text.Replace(".", ".")
-        Me.Target_Box.Text.Replace(":", ":")
-        Me.Target_Box.Text.Replace(",", ",")
-        Me.Target_Box.Text.Replace("،", "،")
         Me.Target_Box.DeselectAll()
         ' Focus returns False when the target box cannot take focus; the result is kept in
         ' Focus_Status.

@@ -4,8 +4,8 @@
 ' address are set in app.config (system.serviceModel/client, contract
 ' "BingTranslatorService.LanguageService").
 '
-' Written in the style of a generated service reference, but kept small: only
-' the Translate operation and the parameterless client constructor are here.
+' Only the Translate operation and the parameterless client constructor are
+' here.
 '------------------------------------------------------------------------------
 
 Namespace BingTranslatorService
