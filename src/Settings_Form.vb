@@ -8,7 +8,7 @@ Public Class Settings_Form
         ' Stored without spaces and rebuilt as Read_INI_File builds it, so the translation window
         ' ends sentences at these characters from its next sentence on.
         Trjm_Form.Segmentation_String_in_INI = Segmentation_Chars_Box.Text.Replace(" ", "")
-        Trjm_Form.Segmentation_String = Trjm_Form.Insert_spaces_between_characeters(Trjm_Form.Segmentation_String_in_INI) + Trjm_Form.Segmentation_Mandatory_Elements
+        Trjm_Form.Segmentation_String = Trjm_Form.Insert_spaces_between_characters(Trjm_Form.Segmentation_String_in_INI) + Trjm_Form.Segmentation_Mandatory_Elements
         Trjm_Form.Write_INI_File()
         Me.Close()
     End Sub

@@ -38,7 +38,7 @@ Partial Public Class Trjm_Form
     ''' <summary>
     ''' Puts a space after every character, so "abc" gives "a b c ". An empty string gives "".
     ''' </summary>
-    Function Insert_spaces_between_characeters(ByVal m_String As String)
+    Function Insert_spaces_between_characters(ByVal m_String As String)
 
         Dim m As Integer
         Dim m_Spaced_String As String = ""
@@ -126,7 +126,7 @@ Partial Public Class Trjm_Form
                     INI_Is_Valid = True
                 End If
 
-                Segmentation_String = Me.Insert_spaces_between_characeters(Segmentation_String_in_INI) + Segmentation_Mandatory_Elements
+                Segmentation_String = Me.Insert_spaces_between_characters(Segmentation_String_in_INI) + Segmentation_Mandatory_Elements
             End If
 
 
@@ -342,7 +342,7 @@ Partial Public Class Trjm_Form
 
 
         Segmentation_String_in_INI = ""
-        Segmentation_String = Me.Insert_spaces_between_characeters(Segmentation_String_in_INI) + Segmentation_Mandatory_Elements
+        Segmentation_String = Me.Insert_spaces_between_characters(Segmentation_String_in_INI) + Segmentation_Mandatory_Elements
 
         If Dont_Show_Info_Waiver_Form = True Then
             WriteLine(1, "True")

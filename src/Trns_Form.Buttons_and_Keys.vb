@@ -745,7 +745,7 @@ Partial Public Class Trns_Form
 
             ' Set before closing so that activation code running during the shutdown can tell that
             ' closing is in progress.
-            Acticated_Sub_Called_By_Closing_Process = True
+            Activated_Sub_Called_By_Closing_Process = True
 
             ' Errors from closing or quitting Word are passed over, so that Me.Close is still
             ' reached.

@@ -3,7 +3,7 @@ Partial Public Class Trns_Form
 
     Private Sub Form_Load(sender As Object, e As System.EventArgs) Handles MyBase.Load
 
-        Acticated_Sub_Called_By_Closing_Process = False
+        Activated_Sub_Called_By_Closing_Process = False
         Char_Cntr = 1
         Result_Btn.Text = "0%"
         Me.SetDesktopLocation(200, 200)

@@ -36,12 +36,12 @@ Quit_Trns_Form_Deactivate:
         If Trjm_Form.Is_MSWord_Running = False Then
             ' Me.Close raises further form events. The flag makes any re-entrant Activated call
             ' return at once instead of touching Word.
-            Acticated_Sub_Called_By_Closing_Process = True
+            Activated_Sub_Called_By_Closing_Process = True
             On Error Resume Next
             Me.Close()
         End If
 
-        If Acticated_Sub_Called_By_Closing_Process Then
+        If Activated_Sub_Called_By_Closing_Process Then
             Exit Sub
         End If
         On Error GoTo Quit_Trns_Form_Activated
@@ -72,7 +72,7 @@ Quit_Trns_Form_Activated:
 
             If MsgBox("It seems that either the document has been closed, or that MSWord has a dialog window open. " & vbCr & vbCr _
              & "If the document is stil open and there is a dialog window open in MS Word, then close the MS Word open dialog and then Click 'OK' to resume using HandyTranslator," & vbCr & vbCr & "or: " & vbCr & vbCr & "If the document has been closed, please Click 'Cancel' to EXIT HandyTranslator now.", MsgBoxStyle.OkCancel, "MSWord is NOT RESPONDING ..") = MsgBoxResult.Cancel Then
-                Acticated_Sub_Called_By_Closing_Process = True
+                Activated_Sub_Called_By_Closing_Process = True
                 On Error Resume Next
                 Me.Close()
                 Exit Sub

@@ -37,7 +37,7 @@ Partial Public Class Trns_Form
 
     Private m_Start As Int32
 
-    Dim Acticated_Sub_Called_By_Closing_Process As Boolean
+    Dim Activated_Sub_Called_By_Closing_Process As Boolean
 
     ''' <summary>
     ''' There are four slots here, one per Closest_n radio button. Each Closest_Seg_n is read
